@@ -1,0 +1,401 @@
+Partial Friend Class Depthdraw
+    Inherits System.Windows.Forms.Form
+
+#Region "Define"
+
+    Private Declare Function GetDC Lib "user32" (ByVal hWnd As IntPtr) As IntPtr
+    Private Declare Function GetPixel Lib "gdi32" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer) As Integer
+
+#End Region
+
+#Region "GUI"
+    Private Sub PictureBox_Main_dop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_main_dop.MouseMove
+        If mouse_click_ind = True Then Exit Sub
+        ' Resize cursors apply only to a selected layer whose outline is finished and not being
+        ' drawn.
+        If Not (frames_current_sil > -1 And sil_finish = True And sil_start = False) Then Exit Sub
+
+        If press_shift = True Then
+            Dim layer_selectbox As Rectangle = sils(frames_current_sil).rect2
+            Dim rec_scale_wb As New Rectangle(0, layer_selectbox.Y, layer_selectbox.X, layer_selectbox.Height)
+            Dim rec_scale_wh As New Rectangle(layer_selectbox.X + +layer_selectbox.Width, layer_selectbox.Y, PB_w - layer_selectbox.X - layer_selectbox.Width, layer_selectbox.Height)
+            Dim rec_scale_hb As New Rectangle(layer_selectbox.X, 0, layer_selectbox.Width, layer_selectbox.Y)
+            Dim rec_scale_hh As New Rectangle(layer_selectbox.X, layer_selectbox.Y + +layer_selectbox.Height, layer_selectbox.Width, PB_h - layer_selectbox.Y - layer_selectbox.Height)
+            Dim rec_scale_n_n1 As New Rectangle(0, 0, layer_selectbox.X, layer_selectbox.Y)
+            Dim rec_scale_n_n2 As New Rectangle(layer_selectbox.X + layer_selectbox.Width, 0, PB_w - layer_selectbox.X - layer_selectbox.Width, layer_selectbox.Y)
+            Dim rec_scale_n_n3 As New Rectangle(0, layer_selectbox.Y + layer_selectbox.Height, layer_selectbox.X, PB_h - layer_selectbox.Y - layer_selectbox.Height)
+            Dim rec_scale_n_n4 As New Rectangle(layer_selectbox.X + layer_selectbox.Width, layer_selectbox.Y + layer_selectbox.Height, PB_w - layer_selectbox.X - layer_selectbox.Width, PB_h - layer_selectbox.Y - layer_selectbox.Height)
+
+            ' With Shift held, the area around rect2 splits into nine regions: inside is 1, the
+            ' side strips are 2-5 and the corners are 6-9. Strips reach out to PB_w and PB_h. This
+            ' block only sets the cursor and mouse_click_type.
+            If (layer_selectbox.Contains(mouseloc) = True And press_shift = True) Then
+                Me.Cursor = Cursors.Cross
+                mouse_click_type = 1
+            ElseIf rec_scale_wb.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeWE
+                mouse_click_type = 2
+            ElseIf rec_scale_wh.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeWE
+                mouse_click_type = 3
+            ElseIf rec_scale_hb.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeNS
+                mouse_click_type = 4
+            ElseIf rec_scale_hh.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeNS
+                mouse_click_type = 5
+            ElseIf rec_scale_n_n1.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeNWSE
+                mouse_click_type = 6
+            ElseIf rec_scale_n_n4.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeNWSE
+                mouse_click_type = 7
+            ElseIf rec_scale_n_n2.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeNESW
+                mouse_click_type = 8
+            ElseIf rec_scale_n_n3.Contains(mouseloc) = True Then
+                Me.Cursor = Cursors.SizeNESW
+                mouse_click_type = 9
+            Else
+                Me.Cursor = Cursors.Default
+                mouse_click_type = 0
+            End If
+        ElseIf press_ctrl = True Then
+            Me.Cursor = Cursors.Arrow
+        Else
+            Me.Cursor = Cursors.Default
+        End If
+    End Sub
+
+    Private Sub PictureBox_Main_dop_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_main_dop.MouseClick
+        If LoadedProject = False Then Exit Sub
+
+        ' Alt, Shift and Ctrl clicks do nothing here. X sets angle markers, Z sets the gradient
+        ' center, and a plain click edits the outline.
+        If press_alt = True Then
+        ElseIf press_shift = True Then
+        ElseIf press_ctrl = True Then
+        ElseIf press_key1 = True Then 'angle markers
+            ' With X held, the first click stores the start marker and the second stores the end.
+            ' The angle is computed only after the second click.
+            If press_key1_ind = False Then
+                angle_x1 = e.Location.X
+                angle_y1 = Me.Height - e.Location.Y
+                press_key1_ind = True
+            Else
+                angle_x2 = e.Location.X
+                angle_y2 = Me.Height - e.Location.Y
+                press_key1_ind = False
+            End If
+
+            If press_key1_ind = False Then
+                ' Purely horizontal or vertical pairs leave angle unchanged. angle is Integer, so
+                ' the result is rounded.
+                If angle_x2 <> angle_x1 And angle_y1 <> angle_y2 Then
+                    ' Y is flipped with Me.Height, so up is positive. Acos(|dx| / length) gives
+                    ' the angle from horizontal, 0..90. The lines below turn it into a clockwise
+                    ' bearing: 0 up, 90 right, 180 down, 270 left. Example: start (0,0) and end
+                    ' (10,10) give 45; end (10,-10) gives 135.
+                    angle = System.Math.Acos(Math.Sqrt((angle_x2 - angle_x1) ^ 2) / Math.Sqrt((angle_x2 - angle_x1) ^ 2 + (angle_y2 - angle_y1) ^ 2)) * 180 / Math.PI
+                    If angle_x2 > angle_x1 And angle_y2 > angle_y1 Then angle = 90 - angle
+                    If angle_x2 > angle_x1 And angle_y2 < angle_y1 Then angle = 90 + angle
+                    If angle_x2 < angle_x1 And angle_y2 > angle_y1 Then angle = 270 + angle
+                    If angle_x2 < angle_x1 And angle_y2 < angle_y1 Then angle = 270 - angle
+                    TB_angle.Text = angle
+                End If
+            End If
+        ElseIf press_key2 = True Then 'change x y
+            ' Maps a view point to picture coordinates, the inverse of the Paint mapping. Example:
+            ' with scale_PB 1 and scale_PB_zoom 0.5 the picture is shown twice as large, so a
+            ' click 100 px right of the offset becomes 50.
+            TB_cx.Text = ((e.Location.X - scale_PB_zoom_loc.X) / scale_PB) * scale_PB_zoom
+            TB_cy.Text = ((e.Location.Y - scale_PB_zoom_loc.Y) / scale_PB) * scale_PB_zoom
+        Else
+            buffered = False
+            GrafLock = True
+            sil_events(e, e.Location.X, e.Location.Y)
+            GrafLock = False
+        End If
+    End Sub
+
+    Private Sub DepthDraw_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If press_alt = True Then 'zoom PB
+            ' Delta is 120 per notch, so each notch changes scale_PB_zoom by 0.05. Rolling forward
+            ' lowers it, which enlarges the view.
+            scale_PB_zoom -= CSng(e.Delta / 120 / 20)
+            ' scale_PB_zoom never exceeds scale_PB, so the shown picture is never smaller than
+            ' PB_w by PB_h.
+            If scale_PB_zoom > scale_PB Then scale_PB_zoom = scale_PB
+            ' Shown size at this zoom. If its right or bottom edge would end inside the box, the
+            ' offset moves so that edge meets the box edge. Example: PB_w 800, scale_PB 1 and zoom
+            ' 0.8 give x = 1000, so an offset of -300 becomes -200.
+            Dim x As Integer = (PB_w * scale_PB) / scale_PB_zoom
+            Dim y As Integer = (PB_h * scale_PB) / scale_PB_zoom
+            If x + scale_PB_zoom_loc.X < PB_w Then
+                scale_PB_zoom_loc.X = PB_w - x
+            End If
+            If y + scale_PB_zoom_loc.Y < PB_h Then
+                scale_PB_zoom_loc.Y = PB_h - y
+            End If
+            scale_PB_zoom_changed = True
+            change_LB_scale()
+
+        Else ' change values
+            ' One notch adds color_step to the focused box, but TB_step itself moves by 1. Only
+            ' the first focused box in this list changes.
+            Dim delt As Integer = (e.Delta / 120) * color_step
+            If TB_step.Focused = True Then delt = e.Delta / 120
+            If TB_color1.Focused = True Then TB_color1.Text = Val(TB_color1.Text) + delt : Exit Sub
+            If TB_color2.Focused = True Then TB_color2.Text = Val(TB_color2.Text) + delt : Exit Sub
+            If TB_color3.Focused = True Then TB_color3.Text = Val(TB_color3.Text) + delt : Exit Sub
+            If TB_angle.Focused = True Then TB_angle.Text = Val(TB_angle.Text) + delt : Exit Sub
+            If TB_step.Focused = True Then TB_step.Text = Val(TB_step.Text) + delt : Exit Sub
+            If TB_cx.Focused = True Then TB_cx.Text = Val(TB_cx.Text) + delt : Exit Sub
+            If TB_cy.Focused = True Then TB_cy.Text = Val(TB_cy.Text) + delt : Exit Sub
+        End If
+    End Sub
+
+    Private Sub DepthDraw_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        press_shift = e.Shift
+        press_ctrl = e.Control
+        press_alt = e.Alt
+        ' KeyValue 88, 90 and 67 are the X, Z and C keys. The modifier flags are refreshed on
+        ' every key release.
+        Select Case e.KeyValue
+            Case 88
+                press_key1 = False
+            Case 90
+                press_key2 = False
+            Case 67
+                press_key3 = False
+        End Select
+
+    End Sub
+
+    Private Sub sil_events(ByVal e As System.Windows.Forms.MouseEventArgs, ByVal cx As Integer, ByVal cy As Integer)
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            ' Before a new point is added to an idle layer that already has points, its button is
+            ' recolored as not selected.
+            If sil_start = False And sils.Count > 0 And frames_current_sil > -1 Then
+                If sils(frames_current_sil).kolvo > 0 Then
+                    cur_layer_color(Color.LimeGreen, False)
+                End If
+            End If
+
+            create_sil_after_finish(2)
+            ' The layer list is redrawn only when drawing begins, not for every point.
+            If sil_start = False Then SilLayersReDraw(False, False, True)
+            sil_start = True
+            sils(frames_current_sil).StartSil(((cx - scale_PB_zoom_loc.X) / scale_PB) * scale_PB_zoom, ((cy - scale_PB_zoom_loc.Y) / scale_PB) * scale_PB_zoom, True)
+        End If
+
+        If e.Button = Windows.Forms.MouseButtons.Right And frames_current_sil > -1 Then
+            ' A right click closes the outline only once it has at least two points.
+            If sils(frames_current_sil).kolvo > 1 Then
+                sils(frames_current_sil).EndSil(((cx - scale_PB_zoom_loc.X) / scale_PB) * scale_PB_zoom, ((cy - scale_PB_zoom_loc.Y) / scale_PB) * scale_PB_zoom)
+                fillgrad(frames_current_sil, True, False)
+                If sil_start = True Then SilLayersReDraw(False, True, False)
+                sil_start = False
+                state = 1
+                Restate()
+                If frames_layers_num > 0 And sils(frames_current_sil).kolvo > 0 Then
+                    cur_layer_color(Color.Red, True)
+                End If
+                render()
+                val_after_changed = True
+            End If
+        End If
+        CursorClip()
+    End Sub
+
+    Private Sub render()
+        date_now = Date.Now
+        GrafLock = True
+        graf_old_main_im = New Bitmap(PB_w, PB_h)
+        ' Layers are drawn in list order, each onto the image left by the previous one. Only
+        ' enabled layers with more than two points are drawn. The assignments share the Bitmap
+        ' object rather than copy it.
+        If state > 0 Then
+            If sils.Count > 0 Then
+                Dim step1 As Integer = 0
+                ' When buffered is set, drawing restarts at layer frames_current_sil - 1 from the
+                ' image saved after that layer. Callers clear buffered whenever layers change.
+                If buffered = True And frames_current_sil > 1 Then
+                    step1 = frames_current_sil - 1
+                    graf_old_main_im = graf_temp_main_im
+                End If
+                For i = step1 To sils.Count - 1
+                    If CBool(sils(i).enable) = True And CInt(sils(i).kolvo) > 2 Then
+                        fillgrad(i, False, True)
+                        graf_old_main_im = graf_main_im
+                        If i = frames_current_sil - 1 Then
+                            buffered = True
+                            graf_temp_main_im = graf_main_im
+                        End If
+                    End If
+                Next
+            Else
+                ' With no layers, or with state 0, the result is a blank PB_w by PB_h bitmap.
+                graf_main_im = graf_old_main_im
+            End If
+        Else
+            graf_main_im = graf_old_main_im
+        End If
+        ' Every call allocates a new full-size bitmap.
+        GC.Collect()
+        GrafLock = False
+    End Sub
+
+    Private Sub PictureBox_Main_dop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox_main_dop.Paint
+        If LoadedProject = False Then Exit Sub
+        ' getdepth reads PBLock. Exceptions inside are swallowed, so PBLock is always cleared.
+        PBLock = True
+        Try
+            Dim rect1 As New Rectangle(0, 0, PB_w, PB_h)
+            ' The picture is scaled by scale_PB / scale_PB_zoom and shifted by scale_PB_zoom_loc.
+            ' The click handlers invert this mapping.
+            Dim rect2 As New Rectangle(scale_PB_zoom_loc.X, scale_PB_zoom_loc.Y, PB_w * scale_PB / scale_PB_zoom, PB_h * scale_PB / scale_PB_zoom)
+            e.Graphics.DrawImage(PictureBox_Main.Image, rect2, rect1, GraphicsUnit.Pixel)
+
+            If frames_layers_num > 0 And frames_current_sil > -1 Then
+                If sil_start = True And sil_finish = False Then
+                    sils(frames_current_sil).ReDraw_Move(e.Graphics, scale_PB, scale_PB_zoom, scale_PB_zoom_loc)
+                Else
+                    sils(frames_current_sil).ReDraw_Select(e.Graphics, scale_PB, scale_PB_zoom, scale_PB_zoom_loc)
+                End If
+            End If
+            ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, color_left, 3, style_left, color_top, 3, style_top, color_right, 3, style_right, color_bottom, 3, style_bottom)
+
+        Catch ex As Exception
+        End Try
+        PBLock = False
+    End Sub
+
+    ''' <summary>
+    ''' Reads the screen pixel under the pointer, not the bitmap, so the value follows whatever is
+    ''' shown there at the current zoom.
+    ''' </summary>
+    Private Function getdepth() As String
+        If PBLock = True Then Return "Depth: " 'prevent hang
+        Try
+            ' GetPixel returns 0x00BBGGRR and the last two hex digits are the red byte, so depth
+            ' is 0..255. Example: &H00336699 gives "99", which is 153. The zero padding keeps two
+            ' digits for values below 16. Any failure returns "Depth: " with no number.
+            Return "Depth: " & Convert.ToInt32(Strings.Right("000000" & Hex$(GetPixel(GetDC(0), MousePosition.X, MousePosition.Y)), 2), 16)
+        Catch ex As Exception
+            Return "Depth: "
+        End Try
+    End Function
+
+    Private Sub DepthDraw_Move(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Screen position of the picture box, refreshed whenever the form moves.
+        pb_x_cor = Me.PointToScreen(PictureBox_Main.Location).X
+        pb_y_cor = Me.PointToScreen(PictureBox_Main.Location).Y
+    End Sub
+
+    Private Sub HotkeysToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_settings.Click
+        SettingsWindow_DD.Show()
+    End Sub
+
+    Private Sub ClickLayer(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        sil_finish = True
+        sil_start = False
+        buffered = False
+        ' Panel_layers holds two controls per layer: the layer button at index 2n and its on/off
+        ' toggle at 2n + 1.
+        Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(DirectCast(sender, Control))
+        Dim silnum As Integer = selectedindex / 2
+        Dim addnum As Integer = selectedindex + 1
+
+        ' With Z held the layer is copied into a new Siluet. With X held that copy is pasted as a
+        ' new layer.
+        If press_key2 = True Then
+            copy_sil = New Siluet
+            sil_copy_func(sils(silnum), copy_sil)
+        ElseIf press_key1 = True Then
+            If IsNothing(copy_sil) = False Then
+                cur_layer_color(Color.LimeGreen, False)
+                ' add_sil must leave frames_current_sil on a valid layer, because it is indexed
+                ' right after.
+                frames_current_sil = -1
+                add_sil(False, copy_sil)
+                sils(frames_current_sil).count_rect()
+                buffered = False
+                SilLayersReDraw(False, False, False)
+                render()
+                cur_layer_color(Color.Red, True)
+            End If
+        Else
+            cur_layer_color(Color.LimeGreen, False)
+            ' The control's Name must be the layer index written as digits.
+            frames_current_sil = sender.name
+            cur_layer_color(Color.Red, True)
+
+            color1 = sils(frames_current_sil).color1
+            color2 = sils(frames_current_sil).color2
+            color3 = sils(frames_current_sil).color3
+            loc = sils(frames_current_sil).loc
+            curve = sils(frames_current_sil).curve
+            angle = sils(frames_current_sil).angle
+            color_op = sils(frames_current_sil).color_op
+            edges = sils(frames_current_sil).edges
+            edges_bool = sils(frames_current_sil).edges_bool
+            c_x = sils(frames_current_sil).center_x
+            c_y = sils(frames_current_sil).center_y
+            sort = sils(frames_current_sil).sort
+            gradient = sils(frames_current_sil).gr_type
+
+            ' TrackBar.Value throws if the stored value is outside the bar's Minimum..Maximum.
+            TrackBar_location.Value = loc
+            TrackBar_curve.Value = curve
+            TrackBar_edges.Value = edges
+            CB_edges.Checked = edges_bool
+
+            Restate()
+            ReGr()
+            ReDepth()
+            TB_cx.Text = c_x
+            TB_cy.Text = c_y
+            TB_angle.Text = angle
+            TB_color1.Text = color1
+            TB_color2.Text = color2
+            TB_color3.Text = color3
+            TrackBar_location.Value = loc
+        End If
+        addsil_ind = False
+    End Sub
+
+    Private Sub ClickLayer_dop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If LoadedProject = False Then Exit Sub
+        Label_ind.Text = "Please, wait"
+        Label_ind.ForeColor = Color.DarkRed
+        Me.Cursor = Cursors.WaitCursor
+        ' Refresh paints the label now, because render blocks the UI thread until it finishes.
+        Label_ind.Refresh()
+
+        buffered = False
+        sil_finish = True
+        sil_start = False
+        Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(DirectCast(sender, Control))
+        ' The toggle sits right after its layer button, so (index - 1) / 2 is the layer number.
+        Dim silnum As Integer = (selectedindex - 1) / 2
+        Dim addnum As Integer = selectedindex
+        ' Green marks an enabled layer and gray a disabled one.
+        If CBool(sils(silnum).enable) = False Then
+            Panel_layers.Controls(addnum).BackColor = Color.LimeGreen
+            sils(silnum).enable = True
+        Else
+            Panel_layers.Controls(addnum).BackColor = Color.Gray
+            sils(silnum).enable = False
+        End If
+        val_changed = True
+        render()
+        Restate()
+        Label_ind.Text = ""
+        Label_ind.ForeColor = Color.LimeGreen
+        Me.Cursor = Cursors.Default
+        Label_ind.Refresh()
+    End Sub
+#End Region
+
+End Class
