@@ -1,13 +1,6 @@
 Partial Friend Class Depthdraw
     Inherits System.Windows.Forms.Form
 
-#Region "Define"
-
-    Private Declare Function GetDC Lib "user32" (ByVal hWnd As IntPtr) As IntPtr
-    Private Declare Function GetPixel Lib "gdi32" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer) As Integer
-
-#End Region
-
 #Region "GUI"
     Private Sub PictureBox_Main_dop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_main_dop.MouseMove
         If mouse_click_ind = True Then Exit Sub
@@ -118,7 +111,7 @@ Partial Friend Class Depthdraw
         End If
     End Sub
 
-    Private Sub DepthDraw_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DepthDraw_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         If press_alt = True Then 'zoom PB
             ' Delta is 120 per notch, so each notch changes scale_PB_zoom by 0.05. Rolling forward
             ' lowers it, which enlarges the view.
@@ -155,7 +148,25 @@ Partial Friend Class Depthdraw
         End If
     End Sub
 
-    Private Sub DepthDraw_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DepthDraw_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        press_shift = e.Shift
+        press_ctrl = e.Control
+        press_alt = e.Alt
+        ' X, Z and C stay pressed until DepthDraw_KeyUp; Delete takes back the last point of the
+        ' outline being drawn.
+        Select Case e.KeyValue
+            Case 88
+                press_key1 = True
+            Case 90
+                press_key2 = True
+            Case 67
+                press_key3 = True
+            Case Keys.Delete
+                If sil_start = True And frames_current_sil > -1 Then sils(frames_current_sil).DelCoord()
+        End Select
+    End Sub
+
+    Private Sub DepthDraw_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         press_shift = e.Shift
         press_ctrl = e.Control
         press_alt = e.Alt
@@ -287,7 +298,7 @@ Partial Friend Class Depthdraw
         End Try
     End Function
 
-    Private Sub DepthDraw_Move(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DepthDraw_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         ' Screen position of the picture box, refreshed whenever the form moves.
         pb_x_cor = Me.PointToScreen(PictureBox_Main.Location).X
         pb_y_cor = Me.PointToScreen(PictureBox_Main.Location).Y

@@ -4,12 +4,12 @@ Imports System.Drawing.Imaging
 Partial Class Depthdraw
     Inherits System.Windows.Forms.Form
 
-    Private Sub Depthdraw_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Depthdraw_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The timer is stopped before the layer list is replaced.
         Timer1.Stop()
         sils = New ArrayList
     End Sub
-    Private Sub DepthDraw_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DepthDraw_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.KeyPreview = True
         Prew = Prew_
         Prew_out = Prew_out_
@@ -27,6 +27,9 @@ Partial Class Depthdraw
         init_PB_w = PictureBox_Main.Width
         init_PB_h = PictureBox_Main.Height
 
+        Dim info As New ApplicationServices.AssemblyInfo(Reflection.Assembly.GetExecutingAssembly())
+        title = info.Title
+        ver = info.Version.ToString
         Me.Text = title + "(DC v" + ver + ")"
 
         ' The cursor clip is captured at load, before CursorClip is ever called.

@@ -235,4 +235,40 @@ Partial Friend Class Depthdraw
         addsil_ind = True
     End Sub
 
+    ''' <summary>
+    ''' Copies the points and every parameter of source into target; the arrays are copied, not
+    ''' shared, so a later edit of one layer leaves the other alone.
+    ''' </summary>
+    Private Sub sil_copy_func(ByVal source As Siluet, ByVal target As Siluet)
+        target.coords = source.coords.Clone()
+        target.kolvo = source.kolvo
+        target.prew = source.prew
+        target.enable = source.enable
+        target.enable_del = source.enable_del
+        target.color1 = source.color1
+        target.color2 = source.color2
+        target.color3 = source.color3
+        target.angle = source.angle
+        target.center_x = source.center_x
+        target.center_y = source.center_y
+        target.gr_type = source.gr_type
+        target.sort = source.sort
+        target.rotate = source.rotate
+        target.scalex = source.scalex
+        target.scaley = source.scaley
+        target.loc = source.loc
+        target.curve = source.curve
+        target.color_op = source.color_op
+        target.edges = source.edges
+        target.edges_bool = source.edges_bool
+        target.p_enable = source.p_enable.Clone()
+        target.p_color = source.p_color.Clone()
+        target.p_opacity = source.p_opacity.Clone()
+        target.p_x = source.p_x.Clone()
+        target.p_y = source.p_y.Clone()
+        target.p_num = source.p_num
+        target.rect = source.rect
+        target.rect2 = source.rect2
+    End Sub
+
 End Class

@@ -286,6 +286,47 @@ Partial Class Depthdraw
         val_changed = True
     End Sub
 
+    ''' <summary>
+    ''' Sets the canvas up for input_file: the picture fitted into the initial picture box with its
+    ''' aspect kept, no layers, and the next left click starting a new outline. Returns 0 when the
+    ''' file is not an image, and nothing is changed then.
+    ''' </summary>
+    Private Function ReadF() As Integer
+        Try
+            Dim img As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(input_file)))
+            input_w = img.Width
+            input_h = img.Height
+            img.Dispose()
+        Catch ex As Exception
+            Return 0
+        End Try
+        If input_w / input_h > init_PB_w / init_PB_h Then
+            PB_w = init_PB_w
+            PB_h = CInt(init_PB_w * input_h / input_w)
+        Else
+            PB_h = init_PB_h
+            PB_w = CInt(init_PB_h * input_w / input_h)
+        End If
+        ' Picture pixels per canvas pixel: a picture twice the box gives 2, shown as 50 %.
+        scale_PB = input_w / PB_w
+        scale_PB_zoom = scale_PB
+        scale_PB_zoom_loc = New Point(0, 0)
+        PNG_Rect = New Rectangle(0, 0, PB_w, PB_h)
+        ImageApplyRect = PNG_Rect
+        graf_main_im = New Bitmap(PB_w, PB_h)
+        graf_old_main_im = New Bitmap(PB_w, PB_h)
+        clear_sils()
+        clear_panel_layers()
+        read_dd_bool = False
+        input_bool = False
+        output_bool = False
+        frames_current_sil = -1
+        sil_start = False
+        sil_finish = True
+        change_LB_scale()
+        Return 1
+    End Function
+
     Private Sub OpenFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         image_path = Path.GetDirectoryName(OpenFileDialog1.FileName)
         image_name = Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)

@@ -84,7 +84,7 @@ Partial Class Depthdraw
     ''' <summary>
     ''' ArrayList items are Object, so each read needs a cast to the stored type.
     ''' </summary>
-    Friend sils As ArrayList
+    Friend sils As New ArrayList
     Friend LoadedProject As Boolean
     ''' <summary>
     ''' One As clause covers every name in the list, so all four are Integer.
@@ -119,7 +119,7 @@ Partial Class Depthdraw
     Private color1_pen As Color
     Private color2_pen As Color
     Friend Brush_Line As Brush 'Brush
-    Friend Pen_Line As Pen 'Pen
+    Friend Pen_Line As New Pen(Color.Black) 'Pen
     Private copy_sil As Siluet
     Private copy_sils As ArrayList
     Private id As String

@@ -51,6 +51,45 @@ Partial Friend Class GrMap
 
     End Sub
 
+    ''' <summary>
+    ''' Fills the six rows from the layer and draws the map: the canvas with a 10 px margin,
+    ''' scaled by cof_x and cof_y, with the outline, the center and the enabled points in their grey.
+    ''' </summary>
+    Private Sub remake()
+        For i As Integer = 0 To 5
+            Me.Controls("TB_pos_" & (i + 1) & "_x").Text = cur_sil.p_x(i)
+            Me.Controls("TB_pos_" & (i + 1) & "_y").Text = cur_sil.p_y(i)
+            Me.Controls("TB_pos_" & (i + 1) & "_color").Text = cur_sil.p_color(i)
+            Me.Controls("TB_pos_" & (i + 1) & "_opacity").Text = cur_sil.p_opacity(i)
+            CType(Me.Controls("CB_pos_" & (i + 1)), CheckBox).Checked = cur_sil.p_enable(i)
+            v_color(i) = cur_sil.p_color(i)
+            brush_p(i) = New SolidBrush(Color.FromArgb(255, v_color(i), v_color(i), v_color(i)))
+        Next
+
+        cof_x = (Depthdraw.PB_w + 20) / PB_map.Width
+        cof_y = (Depthdraw.PB_h + 20) / PB_map.Height
+        graf_t_im = New Bitmap(PB_map.Width, PB_map.Height)
+        graf_t = Graphics.FromImage(graf_t_im)
+        Dim points As Point() = cur_sil.coords.Clone()
+        For a = 0 To points.Length - 1
+            points(a) = New Point((points(a).X + 10) / cof_x, (points(a).Y + 10) / cof_y)
+        Next
+        coords_path.Reset()
+        coords_path.AddPolygon(points)
+        graf_t.DrawPath(Pen_path, coords_path)
+        ' -1000 is the automatic center, the brush's own center point.
+        If c_x = -1000 And c_y = -1000 Then
+            c_x = cur_sil.brush_c_x
+            c_y = cur_sil.brush_c_y
+        End If
+        graf_t.FillEllipse(brush_c, (c_x + 10) / cof_x - 4, (c_y + 10) / cof_y - 4, 8, 8)
+        For i As Integer = 0 To 5
+            If cur_sil.p_enable(i) Then graf_t.FillEllipse(brush_p(i), (cur_sil.p_x(i) + 10) / cof_x - 3, (cur_sil.p_y(i) + 10) / cof_y - 3, 6, 6)
+        Next
+        graf_t.Dispose()
+        PB_map.Image = graf_t_im
+    End Sub
+
 
     ''' <summary>
     ''' Color.Empty returns each button to its default background, so at most one Add button shows

@@ -112,6 +112,37 @@ Partial Class Siluet
         count_rect()
     End Sub
     ''' <summary>
+    ''' rect is the bounding box of the points and rect2 the frame ReDraw_Select draws, 10 px
+    ''' outside rect and turned and scaled about the brush center as merge draws. merge_x/y/w/h
+    ''' bound every pixel the fill can touch, within the canvas.
+    ''' </summary>
+    Sub count_rect()
+        Dim pthGrBrush As New PathGradientBrush(coords)
+        brush_c_x = pthGrBrush.CenterPoint.X
+        brush_c_y = pthGrBrush.CenterPoint.Y
+        pthGrBrush.Dispose()
+        Dim fill As New GraphicsPath
+        fill.AddPolygon(coords)
+        rect = Rectangle.Round(fill.GetBounds())
+
+        Dim m As New Matrix
+        m.Translate(brush_c_x, brush_c_y)
+        m.Rotate(rotate)
+        m.Scale(scalex, scaley)
+        m.Translate(-brush_c_x, -brush_c_y)
+        Dim frame As New GraphicsPath
+        frame.AddRectangle(Rectangle.Inflate(rect, 10, 10))
+        frame.Transform(m)
+        rect2 = Rectangle.Round(frame.GetBounds())
+        fill.Transform(m)
+        Dim merge_rect As Rectangle = Rectangle.Inflate(Rectangle.Round(fill.GetBounds()), 2, 2)
+        merge_rect.Intersect(New Rectangle(0, 0, PB_w, PB_h))
+        merge_x = merge_rect.X
+        merge_y = merge_rect.Y
+        merge_w = merge_rect.Width
+        merge_h = merge_rect.Height
+    End Sub
+    ''' <summary>
     ''' One "X Y" line per point, each ending in a newline; right after ClearCoords this still
     ''' prints "0 0".
     ''' </summary>
@@ -523,5 +554,43 @@ Partial Class Siluet
         End If
 
         If do_fill Then merge(brush, sort, rotate, scalex, scaley)
+    End Sub
+
+    ''' <summary>
+    ''' A gradient through the enabled points p_x/p_y, each in grey p_color at opacity p_opacity,
+    ''' with color1 at the center (center_x/center_y unless -1000). fillgrad calls it only with
+    ''' three or more enabled points.
+    ''' </summary>
+    Private Sub FillGrCompound(do_prew As Boolean, do_fill As Boolean, op As Integer)
+        Dim pthGrBrush As New PathGradientBrush(coords)
+        brush_c_x = pthGrBrush.CenterPoint.X
+        brush_c_y = pthGrBrush.CenterPoint.Y
+        pthGrBrush.Dispose()
+
+        Dim n As Integer = -1
+        Dim points(5) As Point
+        Dim colors(5), colors_op(5) As Color
+        For a = 0 To 5
+            If p_enable(a) Then
+                n += 1
+                points(n) = New Point(p_x(a), p_y(a))
+                colors(n) = Color.FromArgb(p_opacity(a), p_color(a), p_color(a), p_color(a))
+                colors_op(n) = Color.FromArgb(p_opacity(a) * op \ 255, p_color(a), p_color(a), p_color(a))
+            End If
+        Next
+        ReDim Preserve points(n)
+        ReDim Preserve colors(n)
+        ReDim Preserve colors_op(n)
+
+        Dim gr As New PathGradientBrush(points)
+        gr.SurroundColors = colors
+        gr.CenterColor = Color.FromArgb(255, Me.color1, Me.color1, Me.color1)
+        If Me.center_x <> -1000 Or Me.center_y <> -1000 Then gr.CenterPoint = New PointF(Me.center_x, Me.center_y)
+
+        If do_prew Then draw_prew(gr)
+        gr.SurroundColors = colors_op
+        gr.CenterColor = Color.FromArgb(op, Me.color1, Me.color1, Me.color1)
+
+        If do_fill Then merge(gr, sort, rotate, scalex, scaley)
     End Sub
 End Class
