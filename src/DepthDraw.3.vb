@@ -298,6 +298,47 @@ Partial Friend Class Depthdraw
         End Try
     End Function
 
+    ''' <summary>
+    ''' Applies what changed since the last tick: the form's values go to the selected finished
+    ''' layer, whose thumbnail is redrawn, and the layers are rendered again; the view image that
+    ''' the canvas Paint draws is composed anew when the background or the drawing changed. The
+    ''' canvas is repainted every tick, so the outline follows the pointer.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If LoadedProject = False Then Exit Sub
+        mouseloc = New Point(MousePosition.X - pb_x_cor, MousePosition.Y - pb_y_cor)
+
+        If val_changed Then
+            val_changed = False
+            If frames_current_sil > -1 And sil_finish = True And sil_start = False Then
+                sils(frames_current_sil).ReDraw(state, frames_current_sil, color1, color2, angle, c_x, c_y, sort, gradient)
+                sils(frames_current_sil).color3 = color3
+                sils(frames_current_sil).loc = loc
+                sils(frames_current_sil).curve = curve
+                sils(frames_current_sil).edges = edges
+                sils(frames_current_sil).edges_bool = edges_bool
+                fillgrad(frames_current_sil, True, False)
+                If Panel_layers.Controls.ContainsKey(frames_current_sil) Then Panel_layers.Controls(CStr(frames_current_sil)).BackgroundImage = sils(frames_current_sil).prew
+            End If
+            buffered = False
+            render()
+            scale_PB_zoom_changed = True
+        End If
+
+        ' The view (J6): the background Restate and color_cor chose, with the depth drawing over it.
+        If scale_PB_zoom_changed Then
+            scale_PB_zoom_changed = False
+            PB_zoom_input = New Bitmap(PB_w, PB_h)
+            PB_zoom_input_gr = Graphics.FromImage(PB_zoom_input)
+            PB_zoom_input_gr.DrawImage(PictureBox_Main.BackgroundImage, PNG_Rect)
+            PB_zoom_input_gr.DrawImage(graf_main_im, PNG_Rect)
+            PB_zoom_input_gr.Dispose()
+            PictureBox_Main.Image = PB_zoom_input
+        End If
+        PictureBox_main_dop.Invalidate()
+        DepthLabel.Text = getdepth()
+    End Sub
+
     Private Sub DepthDraw_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         ' Screen position of the picture box, refreshed whenever the form moves.
         pb_x_cor = Me.PointToScreen(PictureBox_Main.Location).X

@@ -41,6 +41,10 @@ Partial Class Depthdraw
         ' DPI is read from a freshly created bitmap, not from the loaded image.
         vDpi = ImageEmptyPB.VerticalResolution
         hDpi = ImageEmptyPB.HorizontalResolution
+        ' libgdiplus gives a new bitmap 0 dpi, which SetResolution refuses; Windows gives it the
+        ' display's, so that is taken then.
+        If vDpi = 0 Then vDpi = CreateGraphics().DpiY
+        If hDpi = 0 Then hDpi = CreateGraphics().DpiX
     End Sub
     Friend Sub reload()
         ReadF()

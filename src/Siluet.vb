@@ -75,6 +75,44 @@ Partial Class Siluet
     Public rect As Rectangle
     Public rect2 As Rectangle
     ''' <summary>
+    ''' A layer with no point yet (kolvo -1), sized for the form's canvas; the form's drawing
+    ''' flags are left alone.
+    ''' </summary>
+    Sub New()
+        ReDim coords(0)
+        kolvo = -1
+        p_enable = New Boolean(5) {}
+        p_color = New Integer(5) {}
+        p_opacity = New Integer() {255, 255, 255, 255, 255, 255}
+        p_x = New Integer(5) {}
+        p_y = New Integer(5) {}
+        PB_w = Depthdraw.PB_w
+        PB_h = Depthdraw.PB_h
+        ' Thumbnails are 80 px wide with the canvas's aspect ratio, as the layer panel lays them out.
+        w = 80
+        h = CInt(PB_h / PB_w * w)
+        bitsPerPixel = 4
+    End Sub
+    ''' <summary>
+    ''' Appends a point: by_click is True for a click on the canvas, False for a point read from a
+    ''' file.
+    ''' </summary>
+    Sub StartSil(x As Integer, y As Integer, by_click As Boolean)
+        kolvo += 1
+        ReDim Preserve coords(kolvo)
+        coords(kolvo) = New Point(x, y)
+    End Sub
+    ''' <summary>
+    ''' Closes the outline with a last point, unless it repeats the last one (a reload must not grow
+    ''' the outline), counts the enabled gradient points and tells the form that the layer is finished.
+    ''' </summary>
+    Sub EndSil(x As Integer, y As Integer)
+        If coords(kolvo).X <> x Or coords(kolvo).Y <> y Then StartSil(x, y, False)
+        count_rect()
+        count_p_num()
+        Depthdraw.sil_finish = True
+    End Sub
+    ''' <summary>
     ''' Reads p_enable(0) to p_enable(5), so p_enable needs at least six elements or this throws.
     ''' </summary>
     Sub count_p_num()
@@ -154,13 +192,13 @@ Partial Class Siluet
         Return str
     End Function
     Sub ReDraw(state As Integer, sil_num As Integer, color1 As Integer, color2 As Integer, angle As Integer, cx As Integer, cy As Integer, sort As Integer, gradient As Integer)
-        color1 = Depthdraw.color1
-        color2 = Depthdraw.color2
+        Me.color1 = Depthdraw.color1
+        Me.color2 = Depthdraw.color2
         center_x = Depthdraw.c_x
         center_y = Depthdraw.c_y
-        angle = Depthdraw.angle
+        Me.angle = Depthdraw.angle
         gr_type = Depthdraw.gradient
-        sort = Depthdraw.sort
+        Me.sort = Depthdraw.sort
     End Sub
     ''' <summary>
     ''' Maps image coordinates to screen as X * scale_PB / scale_PB_zoom + loc.X, e.g. 200 * 0.5 / 2

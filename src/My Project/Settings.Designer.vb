@@ -20,6 +20,11 @@ Namespace My
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
         Private Shared Sub AutoSaveSettings(sender As Global.System.Object, e As Global.System.EventArgs)
             If My.Application.SaveMySettingsOnExit Then
+                ' Mono writes a setting still at its default as an empty value, which reads back as "":
+                ' each value is set to itself first, so every one is written.
+                For Each value As Global.System.Configuration.SettingsPropertyValue In My.Settings.PropertyValues
+                    value.PropertyValue = value.PropertyValue
+                Next
                 My.Settings.Save()
             End If
         End Sub
