@@ -310,7 +310,7 @@ Partial Friend Class Depthdraw
 
         If val_changed Then
             val_changed = False
-            If frames_current_sil > -1 And sil_finish = True And sil_start = False Then
+            If frames_layers_num > 0 And frames_current_sil > -1 And sil_finish = True And sil_start = False Then
                 sils(frames_current_sil).ReDraw(state, frames_current_sil, color1, color2, angle, c_x, c_y, sort, gradient)
                 sils(frames_current_sil).color3 = color3
                 sils(frames_current_sil).loc = loc
@@ -353,10 +353,11 @@ Partial Friend Class Depthdraw
         sil_finish = True
         sil_start = False
         buffered = False
-        ' Panel_layers holds two controls per layer: the layer button at index 2n and its on/off
-        ' toggle at 2n + 1.
+        ' Panel_layers holds two controls per drawn layer, the layer button and its on/off toggle;
+        ' the button's Name is the layer's index in sils, which layers with no button (the empty
+        ' one a new picture starts with) keep from matching the control's position.
         Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(DirectCast(sender, Control))
-        Dim silnum As Integer = selectedindex / 2
+        Dim silnum As Integer = sender.name
         Dim addnum As Integer = selectedindex + 1
 
         ' With Z held the layer is copied into a new Siluet. With X held that copy is pasted as a
@@ -429,8 +430,9 @@ Partial Friend Class Depthdraw
         sil_finish = True
         sil_start = False
         Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(DirectCast(sender, Control))
-        ' The toggle sits right after its layer button, so (index - 1) / 2 is the layer number.
-        Dim silnum As Integer = (selectedindex - 1) / 2
+        ' The toggle sits right after its layer button and is named "pbl_temp_dop" and the layer's
+        ' index in sils.
+        Dim silnum As Integer = sender.Name.Substring("pbl_temp_dop".Length)
         Dim addnum As Integer = selectedindex
         ' Green marks an enabled layer and gray a disabled one.
         If CBool(sils(silnum).enable) = False Then
