@@ -308,6 +308,41 @@ Partial Friend Class Depthdraw
         If LoadedProject = False Then Exit Sub
         mouseloc = New Point(MousePosition.X - pb_x_cor, MousePosition.Y - pb_y_cor)
 
+        ' A drag on the canvas (J9) runs from mouse_click to mouseloc: with Alt it pans the zoomed
+        ' view, the picture still covering the canvas as in DepthDraw_MouseWheel; with Shift it
+        ' moves the selected layer or resizes it by the region MouseDown found; with Ctrl it turns it.
+        If mouse_click_ind2 And mouseloc <> mouse_click Then
+            Dim dx As Single = (mouseloc.X - mouse_click.X) * scale_PB_zoom / scale_PB
+            Dim dy As Single = (mouseloc.Y - mouse_click.Y) * scale_PB_zoom / scale_PB
+            If press_alt Then
+                scale_PB_zoom_loc.X = Math.Min(0, Math.Max(PB_w - CInt(PB_w * scale_PB / scale_PB_zoom), scale_PB_zoom_loc.X + mouseloc.X - mouse_click.X))
+                scale_PB_zoom_loc.Y = Math.Min(0, Math.Max(PB_h - CInt(PB_h * scale_PB / scale_PB_zoom), scale_PB_zoom_loc.Y + mouseloc.Y - mouse_click.Y))
+            ElseIf mouse_click_ind And (press_shift Or press_ctrl) Then
+                Dim layer As Siluet = sils(frames_current_sil)
+                If press_shift Then
+                    Select Case mouse_click_type
+                        Case 1
+                            layer.MoveCoords(dx, dy)
+                        Case 2, 6, 9
+                            layer.scalex -= dx * scale_cof
+                        Case 3, 7, 8
+                            layer.scalex += dx * scale_cof
+                    End Select
+                    Select Case mouse_click_type
+                        Case 4, 6, 8
+                            layer.scaley -= dy * scale_cof
+                        Case 5, 7, 9
+                            layer.scaley += dy * scale_cof
+                    End Select
+                Else
+                    layer.rotate += (mouseloc.X - mouse_click.X) * rotate_cof
+                End If
+                layer.count_rect()
+                val_changed = True
+            End If
+            mouse_click = mouseloc
+        End If
+
         If val_changed Then
             val_changed = False
             If frames_layers_num > 0 And frames_current_sil > -1 And sil_finish = True And sil_start = False Then

@@ -145,8 +145,8 @@ Partial Class Depthdraw
     Private PB_zoom_w, PB_zoom_h As Integer
 
 
-    Private rotate_cof As Single
-    Private scale_cof As Single
+    Private rotate_cof As Single = 0.5 'degrees a canvas pixel of a Ctrl drag turns a layer
+    Private scale_cof As Single = 0.005 'scale a picture pixel of a Shift drag adds to a side
 
     Friend watch As Stopwatch
     ''' <summary>
