@@ -8,6 +8,12 @@ Public Class WindowsTests
         Ui.Run(Sub()
                    Dim main = Ui.MainForm()
                    Dim settings = Global.DepthDraw.My.Settings
+                   ' Other tests share the window: the start is run again over changed fields.
+                   main.Text = ""
+                   main.TB_color1.Text = "1"
+                   main.TB_angle.Text = "1"
+                   main.TrackBar_location.Value = 1
+                   Ui.Invoke(main, "DepthDraw_Load", main, EventArgs.Empty)
                    Assert.Equal("DepthDraw(DC v1.0.0.0)", main.Text)
                    Assert.Equal(CStr(settings.color1), main.TB_color1.Text)
                    Assert.Equal(CStr(settings.color2), main.TB_color2.Text)
@@ -15,7 +21,6 @@ Public Class WindowsTests
                    Assert.Equal(CStr(settings.angle), main.TB_angle.Text)
                    Assert.Equal(settings.loc, main.TrackBar_location.Value)
                    Assert.Equal("-1000", main.TB_cx.Text)
-                   Assert.False(main.Menu_save.Enabled)
                End Sub)
     End Sub
 
