@@ -605,29 +605,57 @@ Partial Class Siluet
         brush_c_y = pthGrBrush.CenterPoint.Y
         pthGrBrush.Dispose()
 
-        Dim n As Integer = -1
-        Dim points(5) As Point
-        Dim colors(5), colors_op(5) As Color
+        ' The stops: x, y, grey and opacity of the center and of each enabled point.
+        Dim stops As New List(Of Integer())
+        If Me.center_x <> -1000 Or Me.center_y <> -1000 Then
+            stops.Add({Me.center_x, Me.center_y, Me.color1, 255})
+        Else
+            stops.Add({brush_c_x, brush_c_y, Me.color1, 255})
+        End If
         For a = 0 To 5
-            If p_enable(a) Then
-                n += 1
-                points(n) = New Point(p_x(a), p_y(a))
-                colors(n) = Color.FromArgb(p_opacity(a), p_color(a), p_color(a), p_color(a))
-                colors_op(n) = Color.FromArgb(p_opacity(a) * op \ 255, p_color(a), p_color(a), p_color(a))
-            End If
+            If p_enable(a) Then stops.Add({p_x(a), p_y(a), p_color(a), p_opacity(a)})
         Next
-        ReDim Preserve points(n)
-        ReDim Preserve colors(n)
-        ReDim Preserve colors_op(n)
 
-        Dim gr As New PathGradientBrush(points)
-        gr.SurroundColors = colors
-        gr.CenterColor = Color.FromArgb(255, Me.color1, Me.color1, Me.color1)
-        If Me.center_x <> -1000 Or Me.center_y <> -1000 Then gr.CenterPoint = New PointF(Me.center_x, Me.center_y)
+        ' Each pixel of the shape's box mixes the stops by inverse squared distance, so every stop
+        ' keeps its own grey and the greys blend between them. (A PathGradientBrush with one color a
+        ' point would do it, but libgdiplus paints such a brush in its center color alone.) The
+        ' fill's copy has the opacity scaled by op.
+        Dim pic As New Bitmap(Me.rect.Width + 1, Me.rect.Height + 1, PixelFormat.Format32bppArgb)
+        Dim pic_op As New Bitmap(pic.Width, pic.Height, PixelFormat.Format32bppArgb)
+        Dim b1 As BitmapData = pic.LockBits(New Rectangle(0, 0, pic.Width, pic.Height), ImageLockMode.WriteOnly, pic.PixelFormat)
+        Dim b2 As BitmapData = pic_op.LockBits(New Rectangle(0, 0, pic.Width, pic.Height), ImageLockMode.WriteOnly, pic.PixelFormat)
+        Dim arr As Byte() = New Byte(b1.Stride * pic.Height - 1) {}
+        Dim arr_op As Byte() = New Byte(arr.Length - 1) {}
+        For y As Integer = 0 To pic.Height - 1
+            For x As Integer = 0 To pic.Width - 1
+                Dim sum_w As Double = 0, sum_c As Double = 0, sum_a As Double = 0
+                For Each s As Integer() In stops
+                    Dim wgt As Double = 1 / (1 + (Me.rect.X + x - s(0)) ^ 2 + (Me.rect.Y + y - s(1)) ^ 2)
+                    sum_w += wgt
+                    sum_c += wgt * s(2)
+                    sum_a += wgt * s(3)
+                Next
+                l = b1.Stride * y + x * bitsPerPixel
+                arr(l) = sum_c / sum_w
+                arr(l + 1) = arr(l)
+                arr(l + 2) = arr(l)
+                arr(l + 3) = sum_a / sum_w
+                arr_op(l) = arr(l)
+                arr_op(l + 1) = arr(l)
+                arr_op(l + 2) = arr(l)
+                arr_op(l + 3) = arr(l + 3) * op \ 255
+            Next
+        Next
+        Marshal.Copy(arr, 0, b1.Scan0, arr.Length)
+        Marshal.Copy(arr_op, 0, b2.Scan0, arr.Length)
+        pic.UnlockBits(b1)
+        pic_op.UnlockBits(b2)
 
+        Dim gr As New TextureBrush(pic)
+        gr.TranslateTransform(Me.rect.X, Me.rect.Y)
         If do_prew Then draw_prew(gr)
-        gr.SurroundColors = colors_op
-        gr.CenterColor = Color.FromArgb(op, Me.color1, Me.color1, Me.color1)
+        gr = New TextureBrush(pic_op)
+        gr.TranslateTransform(Me.rect.X, Me.rect.Y)
 
         If do_fill Then merge(gr, sort, rotate, scalex, scaley)
     End Sub
