@@ -7,10 +7,6 @@ Imports System.IO
 ''' </summary>
 Public Class CanvasTests
 
-    Private Shared Function Square(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer) As Point()
-        Return {New Point(left, top), New Point(right, top), New Point(right, bottom), New Point(left, bottom)}
-    End Function
-
     <Fact>
     Public Sub Open_FitsPictureAndLoadsLayersAndOutputPreview()
         Ui.Run(Sub()
@@ -103,9 +99,9 @@ Public Class CanvasTests
     Public Sub ShapeSettings_SelectedLayerTakesValues_ShiftResetReachesAllLayers()
         Ui.Run(Sub()
                    Dim main = Ui.Open(Ui.Picture("settings.png", 1920, 1080, Color.Black))
-                   Ui.DrawShape(main, Square(300, 100, 500, 300))
+                   Ui.DrawShape(main, Ui.Square(300, 100, 500, 300))
                    Dim other = main.sils(main.frames_current_sil)
-                   Ui.DrawShape(main, Square(100, 100, 300, 300))
+                   Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
                    Dim layer = main.sils(main.frames_current_sil)
                    Dim thumbnail = layer.prew
                    main.GrLine.PerformClick()
@@ -141,9 +137,9 @@ Public Class CanvasTests
         Ui.Run(Sub()
                    Dim main = Ui.Open(Ui.Picture("stack.png", 1920, 1080, Color.Black))
                    main.TB_color1.Text = "200"
-                   Ui.DrawShape(main, Square(100, 100, 300, 300))
+                   Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
                    main.TB_color1.Text = "100"
-                   Ui.DrawShape(main, Square(200, 200, 400, 400))
+                   Ui.DrawShape(main, Ui.Square(200, 200, 400, 400))
                    Ui.Tick(main)
                    Assert.Equal(100, Ui.Grey(main.graf_main_im, 250, 250))
 
@@ -164,7 +160,7 @@ Public Class CanvasTests
     Public Sub View_InputMixOutput_AndCorrectionLeavesDrawing()
         Ui.Run(Sub()
                    Dim main = Ui.Open(Ui.Picture("view.png", 1920, 1080, Color.FromArgb(40, 80, 120)))
-                   Ui.DrawShape(main, Square(100, 100, 300, 300))
+                   Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
                    main.BT_input.PerformClick()
                    Ui.Tick(main)
                    Assert.Equal(40, Ui.Grey(main.PictureBox_Main.Image, 200, 200))

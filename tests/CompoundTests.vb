@@ -15,8 +15,8 @@ Public Class CompoundTests
         Dim main = Ui.MainForm()
         Dim t = vbTab
         Dim rows = ""
-        For Each square In {New Integer() {100, 500}, New Integer() {600, 900}}
-            Dim left = square(0), right = square(1)
+        For Each bounds In {New Integer() {100, 500}, New Integer() {600, 900}}
+            Dim left = bounds(0), right = bounds(1)
             rows &= String.Join(t, {"True", "128", "60", "0", "-1000", "-1000", "5", "0", "ver4", "0", "1", "1", "50", "60", "0",
                                     "True", "True", CStr(left = 100), "False", "False", "False", "30", "128", "230", "0", "0", "0",
                                     "255", "255", "255", "255", "255", "255",
@@ -96,9 +96,9 @@ Public Class CompoundTests
         Ui.Run(Sub()
                    Dim main = Ui.Open(Ui.Picture("map.png", 1920, 1080, Color.Black))
                    main.TB_color1.Text = "200"
-                   Ui.DrawShape(main, {New Point(100, 100), New Point(300, 100), New Point(300, 300), New Point(100, 300)})
+                   Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
                    main.GrLine.PerformClick()
-                   Ui.DrawShape(main, {New Point(500, 100), New Point(700, 100), New Point(700, 300), New Point(500, 300)})
+                   Ui.DrawShape(main, Ui.Square(500, 100, 700, 300))
                    Ui.Invoke(main, "BT_show_map_Click", main.BT_show_map, EventArgs.Empty)
                    Dim map = Global.DepthDraw.My.MyProject.Forms.Map
                    Try

@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class GestureTests
 
-    Private Shared Function Square(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer) As Point()
-        Return {New Point(left, top), New Point(right, top), New Point(right, bottom), New Point(left, bottom)}
-    End Function
-
     ''' <summary>
     ''' Puts the pointer on a canvas point and lets the timer read it.
     ''' </summary>
@@ -29,7 +25,7 @@ Public Class GestureTests
 
     Private Shared Function OpenWithSquare(ByVal name As String) As Global.DepthDraw.Depthdraw
         Dim main = Ui.Open(Ui.Picture(name, 1920, 1080, Color.Black))
-        Ui.DrawShape(main, Square(200, 200, 400, 400))
+        Ui.DrawShape(main, Ui.Square(200, 200, 400, 400))
         Ui.Tick(main)
         Return main
     End Function

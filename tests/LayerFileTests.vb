@@ -6,10 +6,6 @@ Imports System.IO
 ''' </summary>
 Public Class LayerFileTests
 
-    Private Shared Function Square(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer) As Point()
-        Return {New Point(left, top), New Point(right, top), New Point(right, bottom), New Point(left, bottom)}
-    End Function
-
     Private Shared Function Layer(ByVal main As Global.DepthDraw.Depthdraw, ByVal name As String) As Control
         Return main.Panel_layers.Controls(name)
     End Function
@@ -26,11 +22,11 @@ Public Class LayerFileTests
     Private Shared Function ThreeLayers(ByVal name As String) As Global.DepthDraw.Depthdraw
         Dim main = Ui.Open(Ui.Picture(name, 1920, 1080, Color.Black))
         main.TB_color1.Text = "100"
-        Ui.DrawShape(main, Square(100, 100, 300, 300))
+        Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
         main.TB_color1.Text = "150"
-        Ui.DrawShape(main, Square(200, 200, 400, 400))
+        Ui.DrawShape(main, Ui.Square(200, 200, 400, 400))
         main.TB_color1.Text = "200"
-        Ui.DrawShape(main, Square(500, 100, 700, 300))
+        Ui.DrawShape(main, Ui.Square(500, 100, 700, 300))
         Ui.Tick(main)
         Return main
     End Function

@@ -107,6 +107,10 @@ Friend Module Ui
         ClickCanvas(main, points(points.Length - 1).X, points(points.Length - 1).Y, MouseButtons.Right)
     End Sub
 
+    Function Square(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer) As Point()
+        Return {New Point(left, top), New Point(right, top), New Point(right, bottom), New Point(left, bottom)}
+    End Function
+
     Sub Tick(ByVal main As Global.DepthDraw.Depthdraw)
         Invoke(main, "Timer1_Tick", main.Timer1, EventArgs.Empty)
     End Sub
