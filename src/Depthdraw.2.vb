@@ -43,8 +43,12 @@ Partial Class Depthdraw
         hDpi = ImageEmptyPB.HorizontalResolution
         ' libgdiplus gives a new bitmap 0 dpi, which SetResolution refuses; Windows gives it the
         ' display's, so that is taken then.
-        If vDpi = 0 Then vDpi = CreateGraphics().DpiY
-        If hDpi = 0 Then hDpi = CreateGraphics().DpiX
+        If vDpi = 0 Or hDpi = 0 Then
+            Using gr As Graphics = CreateGraphics()
+                vDpi = gr.DpiY
+                hDpi = gr.DpiX
+            End Using
+        End If
     End Sub
     Friend Sub reload()
         ReadF()
