@@ -172,9 +172,7 @@ Partial Friend Class Depthdraw
                         i = data_row.Length - 2
                         sils(frames_current_sil).endSil(CDbl(data_row(i)) * koefx, CDbl(data_row(i + 1)) * koefy)
 
-                        ' i1 is the row index in the file. It matches the shape's index in sils
-                        ' only when sils started empty and no earlier row was skipped.
-                        fillgrad(i1, True, False)
+                        fillgrad(frames_current_sil, True, False)
                     End If
                 Next
 

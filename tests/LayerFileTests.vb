@@ -162,6 +162,20 @@ Public Class LayerFileTests
     End Sub
 
     <Fact>
+    Public Sub LoadOutput_BlankLineBetweenRows_LoadsAndFillsEveryRow()
+        Ui.Run(Sub()
+                   Dim main = Ui.Open(Ui.Picture("blankline.png", 1920, 1080, Color.Black))
+                   Dim row = String.Join(vbTab, {"True", "120", "60", "0", "-1000", "-1000", "1", "0", "100", "100", "300", "100", "300", "300", "100", "300"}) & vbCrLf
+                   IO.File.WriteAllText(LayerFile(main, ".dd7"), row & vbCrLf & row & row)
+                   main.Menu_loadoutput.PerformClick()
+                   Assert.Equal(3, main.sils.Count)
+                   For Each loaded As Global.DepthDraw.Siluet In main.sils
+                       Assert.NotNull(loaded.prew)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Restore_BringsBackSavedLayers_WithoutBackupChangesNothing()
         Ui.Run(Sub()
                    Dim main = ThreeLayers("restore.png")
