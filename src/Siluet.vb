@@ -572,6 +572,10 @@ Partial Class Siluet
 
         If do_prew Then draw_prew(brush)
         brush = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color2, Me.color2, Me.color2), Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Me.angle - 90)
+        ' The fill, with or without Edges (whose blend has cc3 in its middle), takes the opacity op;
+        ' the preview above stays opaque.
+        cc3 = Color.FromArgb(op, cc3)
+        cb.Colors = New Color() {Color.FromArgb(op, cc1), cc3, Color.FromArgb(op, cc2)}
         brush.InterpolationColors = cb
         If Me.edges_bool Then
             Dim cs As Integer = Me.color1 * (Me.edges / 2) / 100 + Me.color3 * (100 - Me.edges / 2) / 100

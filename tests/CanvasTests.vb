@@ -193,6 +193,25 @@ Public Class CanvasTests
     End Sub
 
     <Fact>
+    Public Sub View_TriangleLayerTakesOpacity_WithAndWithoutEdges()
+        Ui.Run(Sub()
+                   Dim main = Ui.Open(Ui.Picture("triangle.png", 1920, 1080, Color.FromArgb(40, 80, 120)))
+                   main.GrTri.PerformClick()
+                   main.CB_edges.Checked = False
+                   Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
+                   main.TrackBar_opacity.Value = 0
+                   Ui.Tick(main)
+                   Assert.Equal(40, Ui.Grey(main.PictureBox_Main.Image, 200, 200))
+                   main.CB_edges.Checked = True
+                   Ui.Tick(main)
+                   Assert.Equal(40, Ui.Grey(main.PictureBox_Main.Image, 200, 200))
+                   main.TrackBar_opacity.Value = 255
+                   Ui.Tick(main)
+                   Assert.InRange(Ui.Grey(main.PictureBox_Main.Image, 200, 200), 150, 170)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DepthLabel_WrittenEachTick()
         Ui.Run(Sub()
                    Dim main = Ui.Open(Ui.Picture("label.png", 640, 360, Color.Black))
