@@ -412,45 +412,53 @@ Partial Friend Class Depthdraw
                 SilLayersReDraw(False, False, False)
                 render()
                 cur_layer_color(Color.Red, True)
+                layer_to_fields()
             End If
         Else
             cur_layer_color(Color.LimeGreen, False)
             ' The control's Name must be the layer index written as digits.
             frames_current_sil = sender.name
             cur_layer_color(Color.Red, True)
-
-            color1 = sils(frames_current_sil).color1
-            color2 = sils(frames_current_sil).color2
-            color3 = sils(frames_current_sil).color3
-            loc = sils(frames_current_sil).loc
-            curve = sils(frames_current_sil).curve
-            angle = sils(frames_current_sil).angle
-            color_op = sils(frames_current_sil).color_op
-            edges = sils(frames_current_sil).edges
-            edges_bool = sils(frames_current_sil).edges_bool
-            c_x = sils(frames_current_sil).center_x
-            c_y = sils(frames_current_sil).center_y
-            sort = sils(frames_current_sil).sort
-            gradient = sils(frames_current_sil).gr_type
-
-            ' TrackBar.Value throws if the stored value is outside the bar's Minimum..Maximum.
-            TrackBar_location.Value = loc
-            TrackBar_curve.Value = curve
-            TrackBar_edges.Value = edges
-            CB_edges.Checked = edges_bool
-
-            Restate()
-            ReGr()
-            ReDepth()
-            TB_cx.Text = c_x
-            TB_cy.Text = c_y
-            TB_angle.Text = angle
-            TB_color1.Text = color1
-            TB_color2.Text = color2
-            TB_color3.Text = color3
-            TrackBar_location.Value = loc
+            layer_to_fields()
         End If
         addsil_ind = False
+    End Sub
+
+    ''' <summary>
+    ''' Fills the fields with the selected layer's values, so the next change starts from them;
+    ''' Restate flags the view for the Tick.
+    ''' </summary>
+    Private Sub layer_to_fields()
+        color1 = sils(frames_current_sil).color1
+        color2 = sils(frames_current_sil).color2
+        color3 = sils(frames_current_sil).color3
+        loc = sils(frames_current_sil).loc
+        curve = sils(frames_current_sil).curve
+        angle = sils(frames_current_sil).angle
+        color_op = sils(frames_current_sil).color_op
+        edges = sils(frames_current_sil).edges
+        edges_bool = sils(frames_current_sil).edges_bool
+        c_x = sils(frames_current_sil).center_x
+        c_y = sils(frames_current_sil).center_y
+        sort = sils(frames_current_sil).sort
+        gradient = sils(frames_current_sil).gr_type
+
+        ' TrackBar.Value throws if the stored value is outside the bar's Minimum..Maximum.
+        TrackBar_location.Value = loc
+        TrackBar_curve.Value = curve
+        TrackBar_edges.Value = edges
+        CB_edges.Checked = edges_bool
+
+        Restate()
+        ReGr()
+        ReDepth()
+        TB_cx.Text = c_x
+        TB_cy.Text = c_y
+        TB_angle.Text = angle
+        TB_color1.Text = color1
+        TB_color2.Text = color2
+        TB_color3.Text = color3
+        TrackBar_location.Value = loc
     End Sub
 
     Private Sub ClickLayer_dop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)

@@ -60,20 +60,27 @@ Public Class LayerFileTests
                    Assert.Equal(3, main.frames_current_sil)
                    Assert.Equal(150, main.sils(1).color1)
 
-                   ' Z + click copies layer 3, X + click pastes it as a new layer with its own arrays.
+                   ' With layer 2 (grey 200) selected, Z + click copies layer 3 and X + click pastes
+                   ' it as a new layer with its own arrays, selected with its values in the fields,
+                   ' which a view switch then keeps on it.
+                   Ui.Invoke(main, "ClickLayer", Layer(main, "2"), args)
                    main.press_key2 = True
                    Ui.Invoke(main, "ClickLayer", Layer(main, "3"), args)
                    main.press_key2 = False
                    main.press_key1 = True
                    Ui.Invoke(main, "ClickLayer", Layer(main, "1"), args)
                    main.press_key1 = False
+                   main.BT_output.PerformClick()
+                   Ui.Tick(main)
                    Assert.Equal(5, main.sils.Count)
                    Dim pasted = main.sils(4)
                    Assert.Equal(4, main.frames_current_sil)
                    Assert.Equal(first.coords, pasted.coords)
                    Assert.NotSame(first.coords, pasted.coords)
                    Assert.NotSame(first.p_x, pasted.p_x)
-                   Assert.Equal({first.color1, first.gr_type, first.sort}, {pasted.color1, pasted.gr_type, pasted.sort})
+                   Assert.Equal({100, first.gr_type, first.sort}, {pasted.color1, pasted.gr_type, pasted.sort})
+                   Assert.Equal("100", main.TB_color1.Text)
+                   Assert.Equal(100, Ui.Grey(main.PictureBox_Main.Image, 250, 250))
                    Assert.NotNull(Layer(main, "4").BackgroundImage)
                End Sub)
     End Sub
