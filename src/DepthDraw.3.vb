@@ -410,8 +410,8 @@ Partial Friend Class Depthdraw
                 sils(frames_current_sil).count_rect()
                 buffered = False
                 SilLayersReDraw(False, False, False)
-                render()
                 cur_layer_color(Color.Red, True)
+                ' layer_to_fields renders through Restate.
                 layer_to_fields()
             End If
         Else
