@@ -25,6 +25,12 @@ Friend Module Ui
             thread.IsBackground = True
             thread.Start()
             ready.WaitOne()
+            ' Before the test domain unloads, the UI thread leaves its loop (its windows close and the
+            ' timer stops) and ends, so the unload aborts it nowhere, not in the middle of a paint.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                                 context.Send(Sub() Application.ExitThread(), Nothing)
+                                                                 thread.Join()
+                                                             End Sub
         End If
         Dim failure As Exception = Nothing
         context.Send(Sub()
