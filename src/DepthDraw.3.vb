@@ -116,6 +116,9 @@ Partial Friend Class Depthdraw
             ' Delta is 120 per notch, so each notch changes scale_PB_zoom by 0.05. Rolling forward
             ' lowers it, which enlarges the view.
             scale_PB_zoom -= CSng(e.Delta / 120 / 20)
+            ' A notch that takes it below 0.01 (to zero or below, where the sizes below would
+            ' overflow or invert the view) is undone, so the zoom stops at its last step.
+            If scale_PB_zoom < 0.01 Then scale_PB_zoom += CSng(e.Delta / 120 / 20)
             ' scale_PB_zoom never exceeds scale_PB, so the shown picture is never smaller than
             ' PB_w by PB_h.
             If scale_PB_zoom > scale_PB Then scale_PB_zoom = scale_PB
@@ -225,15 +228,16 @@ Partial Friend Class Depthdraw
         graf_old_main_im = New Bitmap(PB_w, PB_h)
         ' Layers are drawn in list order, each onto the image left by the previous one. Only
         ' enabled layers with more than two points are drawn. The assignments share the Bitmap
-        ' object rather than copy it.
+        ' object rather than copy it; the buffer alone is a copy.
         If state > 0 Then
             If sils.Count > 0 Then
                 Dim step1 As Integer = 0
-                ' When buffered is set, drawing restarts at layer frames_current_sil - 1 from the
-                ' image saved after that layer. Callers clear buffered whenever layers change.
+                ' When buffered is set, drawing restarts at layer frames_current_sil from the image
+                ' saved after layer frames_current_sil - 1. Callers clear buffered whenever layers
+                ' change.
                 If buffered = True And frames_current_sil > 1 Then
-                    step1 = frames_current_sil - 1
-                    graf_old_main_im = graf_temp_main_im
+                    step1 = frames_current_sil
+                    graf_old_main_im = graf_temp_main_im.Clone
                 End If
                 For i = step1 To sils.Count - 1
                     If CBool(sils(i).enable) = True And CInt(sils(i).kolvo) > 2 Then
@@ -241,10 +245,12 @@ Partial Friend Class Depthdraw
                         graf_old_main_im = graf_main_im
                         If i = frames_current_sil - 1 Then
                             buffered = True
-                            graf_temp_main_im = graf_main_im
+                            graf_temp_main_im = graf_main_im.Clone
                         End If
                     End If
                 Next
+                ' With no layer drawn this is the blank bitmap or the buffer.
+                graf_main_im = graf_old_main_im
             Else
                 ' With no layers, or with state 0, the result is a blank PB_w by PB_h bitmap.
                 graf_main_im = graf_old_main_im
@@ -292,7 +298,10 @@ Partial Friend Class Depthdraw
             ' GetPixel returns 0x00BBGGRR and the last two hex digits are the red byte, so depth
             ' is 0..255. Example: &H00336699 gives "99", which is 153. The zero padding keeps two
             ' digits for values below 16. Any failure returns "Depth: " with no number.
-            Return "Depth: " & Convert.ToInt32(Strings.Right("000000" & Hex$(GetPixel(GetDC(0), MousePosition.X, MousePosition.Y)), 2), 16)
+            Dim hdc As IntPtr = GetDC(0)
+            Dim pixel As Integer = GetPixel(hdc, MousePosition.X, MousePosition.Y)
+            ReleaseDC(0, hdc)
+            Return "Depth: " & Convert.ToInt32(Strings.Right("000000" & Hex$(pixel), 2), 16)
         Catch ex As Exception
             Return "Depth: "
         End Try

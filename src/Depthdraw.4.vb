@@ -52,8 +52,8 @@ Partial Class Depthdraw
 
                 ' Every existing control is pushed down one row, so the newest thumbnail sits on
                 ' top. Higher indexes therefore appear higher in the panel.
-                For i_c = 0 To Me.Panel_layers.Controls.Count - 1
-                    Me.Panel_layers.Controls.Item(i_c).Location = New System.Drawing.Point(Me.Panel_layers.Controls.Item(i_c).Location.X, Me.Panel_layers.Controls.Item(i_c).Location.Y + scl + 10)
+                For c As Integer = 0 To Me.Panel_layers.Controls.Count - 1
+                    Me.Panel_layers.Controls.Item(c).Location = New System.Drawing.Point(Me.Panel_layers.Controls.Item(c).Location.X, Me.Panel_layers.Controls.Item(c).Location.Y + scl + 10)
                 Next
                 ' Inside a scrolled panel, positions are relative to the visible area. Subtracting
                 ' the scroll value puts the control at the top of the content.
@@ -275,11 +275,12 @@ Partial Class Depthdraw
                 Dim m_Graphics2 As Graphics = Graphics.FromImage(Me.input_orig)
                 m_Graphics2.DrawImage(u_img, Me.PNG_Rect)
                 m_Graphics2.Dispose()
+                u_img.Dispose()
             Else
-                ' Two separate decodes keep input and input_orig as distinct objects, so edits to
-                ' input leave input_orig unchanged.
+                ' Two separate decodes, each from its own stream, keep input and input_orig as
+                ' distinct objects, so edits to input leave input_orig unchanged.
                 Me.input = Image.FromStream(mm)
-                Me.input_orig = Image.FromStream(mm)
+                Me.input_orig = Image.FromStream(New System.IO.MemoryStream(data))
             End If
             Me.input_bool = True
         End If
@@ -304,6 +305,7 @@ Partial Class Depthdraw
                     Me.frames_done = False
                 End If
                 m_Graphics.Dispose()
+                u_img.Dispose()
                 Me.output_bool = True
             Catch ex As Exception
                 Me.output = Me.ImageEmptyPB

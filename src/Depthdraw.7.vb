@@ -58,10 +58,10 @@ Partial Class Depthdraw
         TrackBar_curve.Value = curve
         TrackBar_edges.Value = edges
 
-        ' These must stay after the TrackBar assignments: setting Value raises ValueChanged, whose
-        ' handlers overwrite loc and curve.
-        loc = 50
-        curve = 0
+        ' loc and curve take the stored values the bars show, which their ValueChanged handlers
+        ' also write when Value changes.
+        loc = My.Settings.loc
+        curve = My.Settings.curve
 
         TB_cx.Text = -1000
         TB_cy.Text = -1000
@@ -152,6 +152,7 @@ Partial Class Depthdraw
             gr.DrawImage(input_orig,
                          New Rectangle(New Point(0, 0), New Point(PB_w, PB_h)),
                          0, 0, PB_w, PB_h, GraphicsUnit.Pixel, imageAttributes)
+            imageAttributes.Dispose()
 
             If input.Width > 0 Then PictureBox_Main.BackgroundImage = input
             gr.Dispose()

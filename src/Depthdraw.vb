@@ -39,6 +39,7 @@ Partial Class Depthdraw
     ''' Passing IntPtr.Zero as hWnd gives a DC for the whole screen rather than for one window.
     ''' </summary>
     Private Declare Function GetDC Lib "user32" (ByVal hWnd As IntPtr) As IntPtr
+    Private Declare Function ReleaseDC Lib "user32" (ByVal hWnd As IntPtr, ByVal hdc As IntPtr) As Integer
 
     ''' <summary>
     ''' GetPixel returns a COLORREF laid out as &amp;H00BBGGRR, not ARGB: pure red comes back as

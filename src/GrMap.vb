@@ -112,6 +112,7 @@ Partial Friend Class GrMap
     Private Sub reset(ByVal num As Integer) 'отключает точку в массиве точек
         cur_sil.p_color(num) = color1 'цвет точки по дефолту
         cur_sil.p_enable(num) = False
+        cur_sil.count_p_num()
         ' 255 is full opacity, the top of the 0..255 range the opacity boxes accept.
         cur_sil.p_opacity(num) = 255
 
@@ -157,28 +158,28 @@ Partial Friend Class GrMap
 
     Private Sub TB_pos_1_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_1_x.TextChanged
         ' The point index is fixed per handler: row 1 writes index 0, row 6 writes index 5.
-        cur_sil.p_x(0) = CInt(TB_pos_1_x.Text)
+        cur_sil.p_x(0) = Val(TB_pos_1_x.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_1_y_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_1_y.TextChanged
-        cur_sil.p_y(0) = CInt(TB_pos_1_y.Text)
+        cur_sil.p_y(0) = Val(TB_pos_1_y.Text)
         Depthdraw.val_changed = True
     End Sub
 
 
     Private Sub TB_pos_1_color_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_1_color.TextChanged
-        ' The check runs before CInt reads the text. 0..255 is the byte range that grey levels and
-        ' alpha use.
+        ' The check runs before Val reads the text, which gives 0 for an empty box. 0..255 is the
+        ' byte range that grey levels and alpha use.
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_color(0) = CInt(TB_pos_1_color.Text)
+        cur_sil.p_color(0) = Val(TB_pos_1_color.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_1_opacity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_1_opacity.TextChanged
         ' The same 0..255 bound applies to opacity, matching the alpha range of Color.FromArgb.
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_opacity(0) = CInt(TB_pos_1_opacity.Text)
+        cur_sil.p_opacity(0) = Val(TB_pos_1_opacity.Text)
         Depthdraw.val_changed = True
     End Sub
 
@@ -195,24 +196,24 @@ Partial Friend Class GrMap
     End Sub
 
     Private Sub TB_pos_2_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_2_x.TextChanged
-        cur_sil.p_x(1) = CInt(TB_pos_2_x.Text)
+        cur_sil.p_x(1) = Val(TB_pos_2_x.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_2_y_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_2_y.TextChanged
-        cur_sil.p_y(1) = CInt(TB_pos_2_y.Text)
+        cur_sil.p_y(1) = Val(TB_pos_2_y.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_2_color_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_2_color.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_color(1) = CInt(TB_pos_2_color.Text)
+        cur_sil.p_color(1) = Val(TB_pos_2_color.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_2_opacity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_2_opacity.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_opacity(1) = CInt(TB_pos_2_opacity.Text)
+        cur_sil.p_opacity(1) = Val(TB_pos_2_opacity.Text)
         Depthdraw.val_changed = True
     End Sub
 
@@ -229,24 +230,24 @@ Partial Friend Class GrMap
     End Sub
 
     Private Sub TB_pos_3_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_3_x.TextChanged
-        cur_sil.p_x(2) = CInt(TB_pos_3_x.Text)
+        cur_sil.p_x(2) = Val(TB_pos_3_x.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_3_y_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_3_y.TextChanged
-        cur_sil.p_y(2) = CInt(TB_pos_3_y.Text)
+        cur_sil.p_y(2) = Val(TB_pos_3_y.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_3_color_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_3_color.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_color(2) = CInt(TB_pos_3_color.Text)
+        cur_sil.p_color(2) = Val(TB_pos_3_color.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_3_opacity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_3_opacity.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_opacity(2) = CInt(TB_pos_3_opacity.Text)
+        cur_sil.p_opacity(2) = Val(TB_pos_3_opacity.Text)
         Depthdraw.val_changed = True
     End Sub
 
@@ -263,24 +264,24 @@ Partial Friend Class GrMap
     End Sub
 
     Private Sub TB_pos_4_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_4_x.TextChanged
-        cur_sil.p_x(3) = CInt(TB_pos_4_x.Text)
+        cur_sil.p_x(3) = Val(TB_pos_4_x.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_4_y_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_4_y.TextChanged
-        cur_sil.p_y(3) = CInt(TB_pos_4_y.Text)
+        cur_sil.p_y(3) = Val(TB_pos_4_y.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_4_color_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_4_color.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_color(3) = CInt(TB_pos_4_color.Text)
+        cur_sil.p_color(3) = Val(TB_pos_4_color.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_4_opacity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_4_opacity.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_opacity(3) = CInt(TB_pos_4_opacity.Text)
+        cur_sil.p_opacity(3) = Val(TB_pos_4_opacity.Text)
         Depthdraw.val_changed = True
     End Sub
 
@@ -297,24 +298,24 @@ Partial Friend Class GrMap
     End Sub
 
     Private Sub TB_pos_5_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_5_x.TextChanged
-        cur_sil.p_x(4) = CInt(TB_pos_5_x.Text)
+        cur_sil.p_x(4) = Val(TB_pos_5_x.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_5_y_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_5_y.TextChanged
-        cur_sil.p_y(4) = CInt(TB_pos_5_y.Text)
+        cur_sil.p_y(4) = Val(TB_pos_5_y.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_5_color_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_5_color.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_color(4) = CInt(TB_pos_5_color.Text)
+        cur_sil.p_color(4) = Val(TB_pos_5_color.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_5_opacity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_5_opacity.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_opacity(4) = CInt(TB_pos_5_opacity.Text)
+        cur_sil.p_opacity(4) = Val(TB_pos_5_opacity.Text)
         Depthdraw.val_changed = True
     End Sub
 
@@ -332,24 +333,24 @@ Partial Friend Class GrMap
 
 
     Private Sub TB_pos_6_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_6_x.TextChanged
-        cur_sil.p_x(5) = CInt(TB_pos_6_x.Text)
+        cur_sil.p_x(5) = Val(TB_pos_6_x.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_6_y_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_6_y.TextChanged
-        cur_sil.p_y(5) = CInt(TB_pos_6_y.Text)
+        cur_sil.p_y(5) = Val(TB_pos_6_y.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_6_color_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_6_color.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_color(5) = CInt(TB_pos_6_color.Text)
+        cur_sil.p_color(5) = Val(TB_pos_6_color.Text)
         Depthdraw.val_changed = True
     End Sub
 
     Private Sub TB_pos_6_opacity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_pos_6_opacity.TextChanged
         Req.CheckNum_len(sender, e, 0, 255)
-        cur_sil.p_opacity(5) = CInt(TB_pos_6_opacity.Text)
+        cur_sil.p_opacity(5) = Val(TB_pos_6_opacity.Text)
         Depthdraw.val_changed = True
     End Sub
 

@@ -62,13 +62,13 @@ Friend Class Map
             Dim x2 As Integer = CInt((sil_1.rect.X + sil_1.rect.Width) / scale_PB_w)
             Dim y1 As Integer = CInt(color1 * cof / scale_PB_h)
             Dim y_w As Integer = CInt(color2 * cof / scale_PB_h - y1)
-            Dim y_m As Integer = CInt((color2 * cof / scale_PB_h - y1) / 2)
+            Dim y_m As Integer = CInt((color1 + color2) / 2 * cof / scale_PB_h)
             If sil_1.gr_type = 2 Or sil_1.gr_type = 3 Then
                 y1 = CInt(Math.Min(color1, color2) * cof / scale_PB_w)
                 y_w = CInt(Math.Max(color1, color2) * cof / scale_PB_h - y1)
             End If
             If sil_1.gr_type = 0 Then map_graf.DrawLine(pen_cur, x1, y1, x2, y1)   ' Depth 1-ый
-            If sil_1.gr_type = 1 Then map_graf.DrawLine(pen_cur, x1, y1, x2, y_w) ' Depth 2-ый
+            If sil_1.gr_type = 1 Then map_graf.DrawLine(pen_cur, x1, y1, x2, y1 + y_w) ' Depth 2-ый
             If sil_1.gr_type = 2 Then map_graf.DrawLine(pen_cur, x1, y_m, x2, y_m)   ' Depth 3-ый
             If sil_1.gr_type = 3 Then map_graf.DrawLine(pen_cur, x1, y_m, x2, y_m)
 

@@ -225,11 +225,12 @@ Partial Class Siluet
         pthGrBrush.Dispose()
 
         ' Translate, rotate, scale, translate back: rotation and scaling pivot on the brush center
-        ' point, the same order merge and draw_prew use.
-        gr.TranslateTransform(Me.brush_c_x, Me.brush_c_y)
+        ' point, mapped to the screen as the frame is, in the same order merge and draw_prew use.
+        Dim pivot As New PointF(Me.brush_c_x * scale_PB / scale_PB_zoom + scale_PB_zoom_loc.X, Me.brush_c_y * scale_PB / scale_PB_zoom + scale_PB_zoom_loc.Y)
+        gr.TranslateTransform(pivot.X, pivot.Y)
         gr.RotateTransform(Me.rotate)
         gr.ScaleTransform(Me.scalex, Me.scaley)
-        gr.TranslateTransform(-Me.brush_c_x, -Me.brush_c_y)
+        gr.TranslateTransform(-pivot.X, -pivot.Y)
         Dim rec As New Rectangle(Me.rect.X * scale_PB / scale_PB_zoom + scale_PB_zoom_loc.X, Me.rect.Y * scale_PB / scale_PB_zoom + scale_PB_zoom_loc.Y, Me.rect.Width * scale_PB / scale_PB_zoom, Me.rect.Height * scale_PB / scale_PB_zoom)
         ' The frame is drawn 10 px outside the scaled rectangle on every side.
         gr.DrawLine(Depthdraw.Pen_Line, rec.X - 10, rec.Y - 10, rec.X - 10, rec.Height + rec.Y + 10)
@@ -289,7 +290,7 @@ Partial Class Siluet
             Dim gr3 As Graphics = Graphics.FromImage(Depthdraw.graf_main_im)
             Dim pic3 As New Bitmap(PB_w, PB_h)
 
-            Dim gr4 As Graphics = Graphics.FromImage(pic2)
+            Dim gr4 As Graphics = Graphics.FromImage(pic3)
             ' While an HDC is held, GDI+ drawing on that Graphics fails, so all three are released
             ' before any Dispose.
             Dim hdc_main As IntPtr = gr3.GetHdc()
@@ -307,6 +308,7 @@ Partial Class Siluet
             gr3.Dispose()
             gr2.Dispose()
             gr4.Dispose()
+            pic3.Dispose()
 
             ' The blended bitmap replaces graf_main_im; graf_old_main_im keeps its pixels.
             Depthdraw.graf_main_im = pic2
@@ -375,6 +377,7 @@ Partial Class Siluet
             Depthdraw.graf_main_im.UnlockBits(b1)
 
             imgr.Dispose()
+            pic.Dispose()
         End If
         Depthdraw.GrafLock = False
     End Sub
@@ -392,7 +395,7 @@ Partial Class Siluet
         imgr.FillPolygon(pBrush, coords)
         imgr.Dispose()
         prew = pic.GetThumbnailImage(w, h, Nothing, Nothing)
-        pic = Nothing
+        pic.Dispose()
     End Sub
     Private Sub FillGrOff(do_prew As Boolean, do_fill As Boolean, op As Integer)
         Dim pthGrBrush As New PathGradientBrush(coords)

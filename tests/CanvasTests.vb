@@ -40,6 +40,12 @@ Public Class CanvasTests
                    Assert.Equal(main.PictureBox_Main.Height, main.PB_h)
                    Assert.InRange(main.PB_w / main.PB_h, 0.74, 0.76)
                    Assert.Equal(0, main.Panel_layers.Controls.Count)
+
+                   ' A picture of the box's own size is shown unscaled.
+                   main = Ui.Open(Ui.Picture("box.png", CInt(Ui.Field(main, "init_PB_w")), CInt(Ui.Field(main, "init_PB_h")), Color.FromArgb(40, 80, 120)))
+                   Assert.Equal(1.0F, main.scale_PB)
+                   Assert.Equal(40, Ui.Grey(main.PictureBox_Main.BackgroundImage, 10, 10))
+                   Assert.Equal(40, Ui.Grey(Ui.Field(main, "input_orig"), 10, 10))
                End Sub)
     End Sub
 
@@ -189,6 +195,15 @@ Public Class CanvasTests
                    main.BT_input.PerformClick()
                    Ui.Tick(main)
                    Assert.Equal(40, Ui.Grey(main.PictureBox_Main.Image, 500, 400))
+
+                   ' A render that starts from the buffer of the layers below the selected one
+                   ' blends each layer once.
+                   Ui.DrawShape(main, Ui.Square(250, 250, 350, 350))
+                   main.TrackBar_opacity.Value = 128
+                   Ui.Tick(main)
+                   Dim alpha = {DirectCast(main.graf_main_im, Bitmap).GetPixel(150, 150).A, DirectCast(main.graf_main_im, Bitmap).GetPixel(340, 340).A}
+                   main.BT_mix.PerformClick()
+                   Assert.Equal(alpha, {DirectCast(main.graf_main_im, Bitmap).GetPixel(150, 150).A, DirectCast(main.graf_main_im, Bitmap).GetPixel(340, 340).A})
                End Sub)
     End Sub
 

@@ -81,10 +81,15 @@ Public Class CompoundTests
 
                        map.BT_pos_1_del.PerformClick()
                        Assert.False(layer.p_enable(0))
+                       Assert.Equal(3, layer.p_num)
                        Assert.Equal({128, 255}, {layer.p_color(0), layer.p_opacity(0)})
                        map.CB_pos_5.Checked = True
                        Assert.True(layer.p_enable(4))
                        Assert.Equal(4, layer.p_num)
+
+                       ' An emptied box reads as 0.
+                       map.TB_pos_2_x.Text = ""
+                       Assert.Equal(0, layer.p_x(1))
                    Finally
                        map.Close()
                    End Try
@@ -96,6 +101,8 @@ Public Class CompoundTests
         Ui.Run(Sub()
                    Dim main = Ui.Open(Ui.Picture("map.png", 1920, 1080, Color.Black))
                    main.TB_color1.Text = "200"
+                   Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
+                   main.GrCircle.PerformClick()
                    Ui.DrawShape(main, Ui.Square(100, 100, 300, 300))
                    main.GrLine.PerformClick()
                    Ui.DrawShape(main, Ui.Square(500, 100, 700, 300))
@@ -114,6 +121,15 @@ Public Class CompoundTests
                            Assert.False(found(Color.Red, 0, split))
                            Assert.True(found(Color.Red, split, box.Width))
                            Assert.False(found(Color.Black, split, box.Width))
+
+                           ' Depth 200 flat, the circle between 200 and 60 at their middle, the line from 200 to 60.
+                           Dim depth_y = Function(depth As Integer) CInt(depth * (box.Height / 255) / (main.PictureBox_main_dop.Height / box.Height))
+                           Dim at = Function(c As Color, x As Integer, depth As Integer) Enumerable.Range(depth_y(depth) - 1, 3).Any(Function(row) chart.GetPixel(x, row).ToArgb() = c.ToArgb())
+                           Dim x_of = Function(canvas As Integer) canvas * box.Width \ main.PictureBox_main_dop.Width
+                           Assert.True(at(Color.Black, x_of(200), 200))
+                           Assert.True(at(Color.Black, x_of(200), 130))
+                           Assert.True(at(Color.Red, x_of(500), 200))
+                           Assert.True(at(Color.Red, x_of(700), 60))
                        End Using
                    Finally
                        map.Close()

@@ -133,6 +133,14 @@ Public Class GestureTests
                    Ui.ClickCanvas(main, 300, 300)
                    Dim expected As New Point(CInt((300 - offset.X) * zoom / main.scale_PB), CInt((300 - offset.Y) * zoom / main.scale_PB))
                    Assert.Equal(expected, main.sils(main.frames_current_sil).coords(0))
+
+                   ' Rolling on forward stops the zoom at its last step above zero.
+                   main.press_alt = True
+                   For i As Integer = 1 To 60
+                       wheel(120)
+                   Next
+                   main.press_alt = False
+                   Assert.InRange(CSng(Ui.Field(main, "scale_PB_zoom")), 0.01F, 0.06F)
                End Sub)
     End Sub
 

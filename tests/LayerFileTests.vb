@@ -51,6 +51,13 @@ Public Class LayerFileTests
                    Ui.Tick(main)
                    Assert.Equal(0, DirectCast(main.graf_main_im, Bitmap).GetPixel(350, 350).A)
                    Assert.Equal(100, Ui.Grey(main.graf_main_im, 250, 250))
+                   ' With every layer hidden the canvas is blank.
+                   Ui.Invoke(main, "ClickLayer_dop", Layer(main, "pbl_temp_dop1"), args)
+                   Ui.Invoke(main, "ClickLayer_dop", Layer(main, "pbl_temp_dop3"), args)
+                   Ui.Tick(main)
+                   Assert.Equal(0, DirectCast(main.graf_main_im, Bitmap).GetPixel(600, 200).A)
+                   Ui.Invoke(main, "ClickLayer_dop", Layer(main, "pbl_temp_dop1"), args)
+                   Ui.Invoke(main, "ClickLayer_dop", Layer(main, "pbl_temp_dop3"), args)
 
                    ' Dragging layer 1 two rows up puts it last, drawn over the others.
                    Dim row As Integer = CInt(main.PB_h / main.PB_w * 80) + 10
