@@ -201,9 +201,10 @@ Public Class CanvasTests
                    Ui.DrawShape(main, Ui.Square(250, 250, 350, 350))
                    main.TrackBar_opacity.Value = 128
                    Ui.Tick(main)
-                   Dim alpha = {DirectCast(main.graf_main_im, Bitmap).GetPixel(150, 150).A, DirectCast(main.graf_main_im, Bitmap).GetPixel(340, 340).A}
+                   Dim alphas = Function() {DirectCast(main.graf_main_im, Bitmap).GetPixel(150, 150).A, DirectCast(main.graf_main_im, Bitmap).GetPixel(340, 340).A}
+                   Dim once = alphas()
                    main.BT_mix.PerformClick()
-                   Assert.Equal(alpha, {DirectCast(main.graf_main_im, Bitmap).GetPixel(150, 150).A, DirectCast(main.graf_main_im, Bitmap).GetPixel(340, 340).A})
+                   Assert.Equal(once, alphas())
                End Sub)
     End Sub
 
