@@ -317,7 +317,7 @@ Partial Friend Class Depthdraw
         If LoadedProject = False Then Exit Sub
         mouseloc = New Point(MousePosition.X - pb_x_cor, MousePosition.Y - pb_y_cor)
 
-        ' A drag on the canvas (J9) runs from mouse_click to mouseloc: with Alt it pans the zoomed
+        ' A drag on the canvas runs from mouse_click to mouseloc: with Alt it pans the zoomed
         ' view, the picture still covering the canvas as in DepthDraw_MouseWheel; with Shift it
         ' moves the selected layer or resizes it by the region MouseDown found; with Ctrl it turns it.
         If mouse_click_ind2 And mouseloc <> mouse_click Then
@@ -369,7 +369,7 @@ Partial Friend Class Depthdraw
             scale_PB_zoom_changed = True
         End If
 
-        ' The view (J6): the background Restate and color_cor chose, with the depth drawing over it.
+        ' The view: the background Restate and color_cor chose, with the depth drawing over it.
         If scale_PB_zoom_changed Then
             scale_PB_zoom_changed = False
             PB_zoom_input = New Bitmap(PB_w, PB_h)

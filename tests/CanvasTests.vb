@@ -1,9 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' Opening a picture (J2), drawing (J3), shape settings (J4), stacking (J5), the views (J6),
-''' picture correction (J7) and the depth label (J18), through the form's menus, buttons, canvas
-''' clicks and timer.
+''' Opening a picture, drawing, shape settings, stacking, the views, picture correction and the
+''' depth label, through the form's menus, buttons, canvas clicks and timer.
 ''' </summary>
 Public Class CanvasTests
 

@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The compound gradient, its point editor GrMap and the depth chart Map (J17). Their buttons are
+''' The compound gradient, its point editor GrMap and the depth chart Map. Their buttons are
 ''' hidden by the designer, so their handlers are called as the buttons would.
 ''' </summary>
 Public Class CompoundTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Canvas gestures (J9): X and Z clicks, Shift and Ctrl drags on the selected layer, Alt + wheel
+''' Canvas gestures: X and Z clicks, Shift and Ctrl drags on the selected layer, Alt + wheel
 ''' zoom and Alt + drag pan, and the wheel over a focused number box. The pointer is moved for
 ''' real, since the timer reads it.
 ''' </summary>

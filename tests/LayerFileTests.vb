@@ -1,8 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The layers panel (J8) and the depth files: save (J10), load output (J11), restore (J12) and
-''' clear frame (J13).
+''' The layers panel and the depth files: save, load output, restore and clear frame.
 ''' </summary>
 Public Class LayerFileTests
 

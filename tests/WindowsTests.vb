@@ -1,5 +1,5 @@
 ''' <summary>
-''' The start (J1) and the Settings, Help and About windows (J14-J16), opened from the main menu.
+''' The start and the Settings, Help and About windows, opened from the main menu.
 ''' </summary>
 Public Class WindowsTests
 
