@@ -68,20 +68,20 @@ Partial Friend Class Depthdraw
         If press_alt = True Then
         ElseIf press_shift = True Then
         ElseIf press_ctrl = True Then
-        ElseIf press_key1 = True Then 'angle markers
+        ElseIf press_x = True Then 'angle markers
             ' With X held, the first click stores the start marker and the second stores the end.
             ' The angle is computed only after the second click.
-            If press_key1_ind = False Then
+            If press_x_ind = False Then
                 angle_x1 = e.Location.X
                 angle_y1 = Me.Height - e.Location.Y
-                press_key1_ind = True
+                press_x_ind = True
             Else
                 angle_x2 = e.Location.X
                 angle_y2 = Me.Height - e.Location.Y
-                press_key1_ind = False
+                press_x_ind = False
             End If
 
-            If press_key1_ind = False Then
+            If press_x_ind = False Then
                 ' Purely horizontal or vertical pairs leave angle unchanged. angle is Integer, so
                 ' the result is rounded.
                 If angle_x2 <> angle_x1 And angle_y1 <> angle_y2 Then
@@ -97,7 +97,7 @@ Partial Friend Class Depthdraw
                     TB_angle.Text = angle
                 End If
             End If
-        ElseIf press_key2 = True Then 'change x y
+        ElseIf press_z = True Then 'change x y
             ' Maps a view point to picture coordinates, the inverse of the Paint mapping. Example:
             ' with scale_PB 1 and scale_PB_zoom 0.5 the picture is shown twice as large, so a
             ' click 100 px right of the offset becomes 50.
@@ -158,12 +158,12 @@ Partial Friend Class Depthdraw
         ' X, Z and C stay pressed until DepthDraw_KeyUp; Delete takes back the last point of the
         ' outline being drawn.
         Select Case e.KeyValue
-            Case 88
-                press_key1 = True
-            Case 90
-                press_key2 = True
-            Case 67
-                press_key3 = True
+            Case Keys.X
+                press_x = True
+            Case Keys.Z
+                press_z = True
+            Case Keys.C
+                press_c = True
             Case Keys.Delete
                 If sil_start = True And frames_current_sil > -1 Then sils(frames_current_sil).DelCoord()
         End Select
@@ -173,15 +173,14 @@ Partial Friend Class Depthdraw
         press_shift = e.Shift
         press_ctrl = e.Control
         press_alt = e.Alt
-        ' KeyValue 88, 90 and 67 are the X, Z and C keys. The modifier flags are refreshed on
-        ' every key release.
+        ' The modifier flags are refreshed on every key release.
         Select Case e.KeyValue
-            Case 88
-                press_key1 = False
-            Case 90
-                press_key2 = False
-            Case 67
-                press_key3 = False
+            Case Keys.X
+                press_x = False
+            Case Keys.Z
+                press_z = False
+            Case Keys.C
+                press_c = False
         End Select
 
     End Sub
@@ -406,10 +405,10 @@ Partial Friend Class Depthdraw
 
         ' With Z held the layer is copied into a new Siluet. With X held that copy is pasted as a
         ' new layer.
-        If press_key2 = True Then
+        If press_z = True Then
             copy_sil = New Siluet
             sil_copy_func(sils(silnum), copy_sil)
-        ElseIf press_key1 = True Then
+        ElseIf press_x = True Then
             If IsNothing(copy_sil) = False Then
                 cur_layer_color(Color.LimeGreen, False)
                 ' add_sil must leave frames_current_sil on a valid layer, because it is indexed

@@ -96,10 +96,10 @@ Partial Class Depthdraw
     Private PB_size As Size
     Friend pb_x_cor As Integer
     Friend pb_y_cor As Integer
-    Friend press_key1 As Boolean
-    Friend press_key1_ind As Boolean
-    Friend press_key2 As Boolean
-    Friend press_key3 As Boolean
+    Friend press_x As Boolean
+    Friend press_x_ind As Boolean
+    Friend press_z As Boolean
+    Friend press_c As Boolean
     Friend press_shift As Boolean
     Friend press_ctrl As Boolean
     Friend press_alt As Boolean

@@ -34,14 +34,14 @@ Public Class GestureTests
     Public Sub XClicksSetAngle_ZClickSetsCenter()
         Ui.Run(Sub()
                    Dim main = OpenWithSquare("keys.png")
-                   main.press_key1 = True
+                   main.press_x = True
                    Ui.ClickCanvas(main, 100, 300)
                    Ui.ClickCanvas(main, 200, 200)
-                   main.press_key1 = False
+                   main.press_x = False
                    Assert.Equal("45", main.TB_angle.Text)
-                   main.press_key2 = True
+                   main.press_z = True
                    Ui.ClickCanvas(main, 250, 260)
-                   main.press_key2 = False
+                   main.press_z = False
                    Ui.Tick(main)
                    Dim layer = main.sils(main.frames_current_sil)
                    Assert.Equal({45, 250, 260}, {layer.angle, layer.center_x, layer.center_y})

@@ -70,12 +70,12 @@ Public Class LayerFileTests
                    ' it as a new layer with its own arrays, selected with its values in the fields,
                    ' which a view switch then keeps on it.
                    Ui.Invoke(main, "ClickLayer", Layer(main, "2"), args)
-                   main.press_key2 = True
+                   main.press_z = True
                    Ui.Invoke(main, "ClickLayer", Layer(main, "3"), args)
-                   main.press_key2 = False
-                   main.press_key1 = True
+                   main.press_z = False
+                   main.press_x = True
                    Ui.Invoke(main, "ClickLayer", Layer(main, "1"), args)
-                   main.press_key1 = False
+                   main.press_x = False
                    main.BT_output.PerformClick()
                    Ui.Tick(main)
                    Assert.Equal(5, main.sils.Count)
