@@ -10,14 +10,14 @@ Partial Friend Class Depthdraw
 
         If press_shift = True Then
             Dim layer_selectbox As Rectangle = sils(frames_current_sil).rect2
-            Dim rec_scale_wb As New Rectangle(0, layer_selectbox.Y, layer_selectbox.X, layer_selectbox.Height)
-            Dim rec_scale_wh As New Rectangle(layer_selectbox.X + +layer_selectbox.Width, layer_selectbox.Y, PB_w - layer_selectbox.X - layer_selectbox.Width, layer_selectbox.Height)
-            Dim rec_scale_hb As New Rectangle(layer_selectbox.X, 0, layer_selectbox.Width, layer_selectbox.Y)
-            Dim rec_scale_hh As New Rectangle(layer_selectbox.X, layer_selectbox.Y + +layer_selectbox.Height, layer_selectbox.Width, PB_h - layer_selectbox.Y - layer_selectbox.Height)
-            Dim rec_scale_n_n1 As New Rectangle(0, 0, layer_selectbox.X, layer_selectbox.Y)
-            Dim rec_scale_n_n2 As New Rectangle(layer_selectbox.X + layer_selectbox.Width, 0, PB_w - layer_selectbox.X - layer_selectbox.Width, layer_selectbox.Y)
-            Dim rec_scale_n_n3 As New Rectangle(0, layer_selectbox.Y + layer_selectbox.Height, layer_selectbox.X, PB_h - layer_selectbox.Y - layer_selectbox.Height)
-            Dim rec_scale_n_n4 As New Rectangle(layer_selectbox.X + layer_selectbox.Width, layer_selectbox.Y + layer_selectbox.Height, PB_w - layer_selectbox.X - layer_selectbox.Width, PB_h - layer_selectbox.Y - layer_selectbox.Height)
+            Dim rect_left As New Rectangle(0, layer_selectbox.Y, layer_selectbox.X, layer_selectbox.Height)
+            Dim rect_right As New Rectangle(layer_selectbox.X + layer_selectbox.Width, layer_selectbox.Y, PB_w - layer_selectbox.X - layer_selectbox.Width, layer_selectbox.Height)
+            Dim rect_top As New Rectangle(layer_selectbox.X, 0, layer_selectbox.Width, layer_selectbox.Y)
+            Dim rect_bottom As New Rectangle(layer_selectbox.X, layer_selectbox.Y + layer_selectbox.Height, layer_selectbox.Width, PB_h - layer_selectbox.Y - layer_selectbox.Height)
+            Dim rect_top_left As New Rectangle(0, 0, layer_selectbox.X, layer_selectbox.Y)
+            Dim rect_top_right As New Rectangle(layer_selectbox.X + layer_selectbox.Width, 0, PB_w - layer_selectbox.X - layer_selectbox.Width, layer_selectbox.Y)
+            Dim rect_bottom_left As New Rectangle(0, layer_selectbox.Y + layer_selectbox.Height, layer_selectbox.X, PB_h - layer_selectbox.Y - layer_selectbox.Height)
+            Dim rect_bottom_right As New Rectangle(layer_selectbox.X + layer_selectbox.Width, layer_selectbox.Y + layer_selectbox.Height, PB_w - layer_selectbox.X - layer_selectbox.Width, PB_h - layer_selectbox.Y - layer_selectbox.Height)
 
             ' With Shift held, the area around rect2 splits into nine regions: inside is 1, the
             ' side strips are 2-5 and the corners are 6-9. Strips reach out to PB_w and PB_h. This
@@ -25,28 +25,28 @@ Partial Friend Class Depthdraw
             If (layer_selectbox.Contains(mouseloc) = True And press_shift = True) Then
                 Me.Cursor = Cursors.Cross
                 mouse_click_type = 1
-            ElseIf rec_scale_wb.Contains(mouseloc) = True Then
+            ElseIf rect_left.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeWE
                 mouse_click_type = 2
-            ElseIf rec_scale_wh.Contains(mouseloc) = True Then
+            ElseIf rect_right.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeWE
                 mouse_click_type = 3
-            ElseIf rec_scale_hb.Contains(mouseloc) = True Then
+            ElseIf rect_top.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeNS
                 mouse_click_type = 4
-            ElseIf rec_scale_hh.Contains(mouseloc) = True Then
+            ElseIf rect_bottom.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeNS
                 mouse_click_type = 5
-            ElseIf rec_scale_n_n1.Contains(mouseloc) = True Then
+            ElseIf rect_top_left.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeNWSE
                 mouse_click_type = 6
-            ElseIf rec_scale_n_n4.Contains(mouseloc) = True Then
+            ElseIf rect_bottom_right.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeNWSE
                 mouse_click_type = 7
-            ElseIf rec_scale_n_n2.Contains(mouseloc) = True Then
+            ElseIf rect_top_right.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeNESW
                 mouse_click_type = 8
-            ElseIf rec_scale_n_n3.Contains(mouseloc) = True Then
+            ElseIf rect_bottom_left.Contains(mouseloc) = True Then
                 Me.Cursor = Cursors.SizeNESW
                 mouse_click_type = 9
             Else
@@ -388,7 +388,7 @@ Partial Friend Class Depthdraw
         pb_y_cor = Me.PointToScreen(PictureBox_Main.Location).Y
     End Sub
 
-    Private Sub HotkeysToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_settings.Click
+    Private Sub Menu_settings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_settings.Click
         SettingsWindow_DD.Show()
     End Sub
 

@@ -15,7 +15,7 @@ Partial Class Depthdraw
     ''' appends a red placeholder for the current silhouette.
     ''' </summary>
     Private Sub SilLayersReDraw(ByVal ind As Boolean, ByVal ind_del As Boolean, ByVal ind_add As Boolean)
-        Dim scl As Integer
+        Dim thumb_h As Integer
         Dim i As Integer = 0
         If ind = True Then
             clear_panel_layers()
@@ -27,17 +27,17 @@ Partial Class Depthdraw
         End If
 
 
-        Dim scl_x As Integer = 80
+        Dim thumb_w As Integer = 80
         ' Thumbnails are 80 px wide and keep the main image's aspect ratio. Example: 800x600 gives
-        ' scl = 60.
-        scl = CInt(Me.PB_h / Me.PB_w * scl_x)
+        ' thumb_h = 60.
+        thumb_h = CInt(Me.PB_h / Me.PB_w * thumb_w)
 
 
-        Dim i_c As Integer = Me.frames_layers_num
+        Dim layer_count As Integer = Me.frames_layers_num
         If ind_del = True Then
             Me.Panel_layers.Controls.RemoveByKey(Me.frames_current_sil)
             Me.Panel_layers.Controls.RemoveByKey("pbl_temp_dop" & Me.frames_current_sil)
-            i_c = i_c - 1
+            layer_count = layer_count - 1
         End If
         For i = 0 To Me.sils.Count - 1
             ' A thumbnail is made only when kolvo exceeds 2, none exists yet, and enable_del is
@@ -53,16 +53,16 @@ Partial Class Depthdraw
                 ' Every existing control is pushed down one row, so the newest thumbnail sits on
                 ' top. Higher indexes therefore appear higher in the panel.
                 For c As Integer = 0 To Me.Panel_layers.Controls.Count - 1
-                    Me.Panel_layers.Controls.Item(c).Location = New System.Drawing.Point(Me.Panel_layers.Controls.Item(c).Location.X, Me.Panel_layers.Controls.Item(c).Location.Y + scl + 10)
+                    Me.Panel_layers.Controls.Item(c).Location = New System.Drawing.Point(Me.Panel_layers.Controls.Item(c).Location.X, Me.Panel_layers.Controls.Item(c).Location.Y + thumb_h + 10)
                 Next
                 ' Inside a scrolled panel, positions are relative to the visible area. Subtracting
                 ' the scroll value puts the control at the top of the content.
                 pictureBox.Location = New System.Drawing.Size(15, -Me.Panel_layers.VerticalScroll.Value)
                 pictureBox2.Location = New System.Drawing.Size(0, -Me.Panel_layers.VerticalScroll.Value)
-                pictureBox.Height = scl
-                pictureBox.Width = scl_x
+                pictureBox.Height = thumb_h
+                pictureBox.Width = thumb_w
                 pictureBox.BackColor = Color.LimeGreen
-                pictureBox2.Height = scl
+                pictureBox2.Height = thumb_h
                 pictureBox2.Width = 13
                 ' The side strip shows the enable state, green when enabled and gray when
                 ' disabled.
@@ -79,8 +79,8 @@ Partial Class Depthdraw
                 AddHandler pictureBox.MouseClick, New System.Windows.Forms.MouseEventHandler(AddressOf ClickLayer)
                 Me.Panel_layers.Controls.Add(pictureBox)
                 Me.Panel_layers.Controls.Add(pictureBox2)
-                i_c = i_c + 1
-                Me.frames_layers_num = i_c
+                layer_count = layer_count + 1
+                Me.frames_layers_num = layer_count
                 Me.sils(i).prew_ind = True
             End If
         Next
@@ -93,10 +93,10 @@ Partial Class Depthdraw
             pictureBox2.Name = "pbl_temp_dop" & Me.frames_current_sil
             pictureBox.Location = New System.Drawing.Size(15, -Me.Panel_layers.VerticalScroll.Value)
             pictureBox2.Location = New System.Drawing.Size(0, -Me.Panel_layers.VerticalScroll.Value)
-            pictureBox.Height = scl
-            pictureBox.Width = scl_x
+            pictureBox.Height = thumb_h
+            pictureBox.Width = thumb_w
             pictureBox.BackColor = Color.Red
-            pictureBox2.Height = scl
+            pictureBox2.Height = thumb_h
             pictureBox2.Width = 13
             pictureBox2.BackColor = Color.LimeGreen
             pictureBox.BorderStyle = BorderStyle.FixedSingle
@@ -106,8 +106,8 @@ Partial Class Depthdraw
             AddHandler pictureBox.MouseClick, New System.Windows.Forms.MouseEventHandler(AddressOf ClickLayer)
             Me.Panel_layers.Controls.Add(pictureBox)
             Me.Panel_layers.Controls.Add(pictureBox2)
-            i_c = i_c + 1
-            Me.frames_layers_num = i_c
+            layer_count = layer_count + 1
+            Me.frames_layers_num = layer_count
 
         End If
     End Sub
@@ -119,24 +119,24 @@ Partial Class Depthdraw
 
     Private Sub ClickLayer_stopdrag(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If Me.layer_drag_ind = True Then
-            Dim scl_x As Integer = 80
-            Dim scl As Integer = CInt(Me.PB_h / Me.PB_w * scl_x)
-            ' e.Location is relative to the dragged thumbnail and rows are scl + 10 apart, so x
-            ' counts whole rows moved. Example: scl = 60, drop at Y = -80 gives Floor(-75 / 70) =
+            Dim thumb_w As Integer = 80
+            Dim thumb_h As Integer = CInt(Me.PB_h / Me.PB_w * thumb_w)
+            ' e.Location is relative to the dragged thumbnail and rows are thumb_h + 10 apart, so x
+            ' counts whole rows moved. Example: thumb_h = 60, drop at Y = -80 gives Floor(-75 / 70) =
             ' -2. Negative x means upward, toward higher indexes.
-            Dim x As Integer = Math.Floor((e.Location.Y + 5) / (scl + 10))
-            Dim lenght_sils As Integer = Me.sils.Count - 1
+            Dim x As Integer = Math.Floor((e.Location.Y + 5) / (thumb_h + 10))
+            Dim last_sil As Integer = Me.sils.Count - 1
 
             If x <> 0 Then
 
                 ' These checks keep the target index layer_drag_s - x within 0 to Count - 1. A
                 ' drop outside that range is ignored.
-                If x < 0 And (Me.layer_drag_s - x) <= lenght_sils Then
-                    mesh_layers_sn(lenght_sils, x)
+                If x < 0 And (Me.layer_drag_s - x) <= last_sil Then
+                    move_layer_up(last_sil, x)
                     SilLayersReDraw(True, False, False)
                     Call cur_layer_color(Color.Red, True)
                 ElseIf x > 0 And (Me.layer_drag_s - x) >= 0 Then
-                    mesh_layers_ns(lenght_sils, x)
+                    move_layer_down(last_sil, x)
                     SilLayersReDraw(True, False, False)
                     Call cur_layer_color(Color.Red, True)
                 End If
@@ -156,23 +156,23 @@ Partial Class Depthdraw
     ''' shifts the items in between down one slot. Example: s = 1, n = -2 turns A,B,C,D,E into
     ''' A,C,D,B,E.
     ''' </summary>
-    Private Sub mesh_layers_sn(ByVal j As Integer, ByVal n As Integer)
+    Private Sub move_layer_up(ByVal j As Integer, ByVal n As Integer)
         ' The copy goes through a temporary array because writing in place would overwrite items
         ' not yet read.
-        Dim sils_mas(j) As Siluet
+        Dim reordered(j) As Siluet
 
         For k = 0 To Me.layer_drag_s - 1
-            sils_mas(k) = sils(k)
+            reordered(k) = sils(k)
         Next
         For k = Me.layer_drag_s To Me.layer_drag_s - n - 1
-            sils_mas(k) = sils((k + 1))
+            reordered(k) = sils((k + 1))
         Next
-        sils_mas(Me.layer_drag_s - n) = sils(Me.layer_drag_s)
+        reordered(Me.layer_drag_s - n) = sils(Me.layer_drag_s)
         For k = Me.layer_drag_s - n + 1 To j
-            sils_mas(k) = sils(k)
+            reordered(k) = sils(k)
         Next
         For k = 0 To j
-            sils(k) = sils_mas(k)
+            sils(k) = reordered(k)
         Next
         ' The moved layer stays the current one at its new index.
         Me.frames_current_sil = Me.layer_drag_s - n
@@ -183,21 +183,21 @@ Partial Class Depthdraw
     ''' and shifts the items in between up one slot. Example: s = 3, n = 2 turns A,B,C,D,E into
     ''' A,D,B,C,E.
     ''' </summary>
-    Private Sub mesh_layers_ns(ByVal j As Integer, ByVal n As Integer)
-        Dim sils_mas(j) As Siluet
+    Private Sub move_layer_down(ByVal j As Integer, ByVal n As Integer)
+        Dim reordered(j) As Siluet
 
         For k = 0 To Me.layer_drag_s - n - 1
-            sils_mas(k) = sils(k)
+            reordered(k) = sils(k)
         Next
-        sils_mas(Me.layer_drag_s - n) = sils(Me.layer_drag_s)
+        reordered(Me.layer_drag_s - n) = sils(Me.layer_drag_s)
         For k = Me.layer_drag_s - n + 1 To Me.layer_drag_s
-            sils_mas(k) = sils((k - 1))
+            reordered(k) = sils((k - 1))
         Next
         For k = Me.layer_drag_s + 1 To j
-            sils_mas(k) = sils(k)
+            reordered(k) = sils(k)
         Next
         For k = 0 To j
-            sils(k) = sils_mas(k)
+            sils(k) = reordered(k)
         Next
         Me.frames_current_sil = Me.layer_drag_s - n
     End Sub

@@ -198,36 +198,36 @@ Partial Friend Class Depthdraw
     ''' is used only when ifnew is False.
     ''' </summary>
     Private Sub add_sil(ByVal ifnew As Boolean, ByVal sil_copy As Siluet)
-        Dim a As New Siluet
-        a.enable = True
-        a.enable_del = False
-        a.color1 = color1
-        a.color2 = color2
-        a.color3 = color3
-        a.loc = loc
-        a.curve = curve
-        a.color_op = color_op
-        a.edges = edges
-        a.edges_bool = edges_bool
+        Dim layer As New Siluet
+        layer.enable = True
+        layer.enable_del = False
+        layer.color1 = color1
+        layer.color2 = color2
+        layer.color3 = color3
+        layer.loc = loc
+        layer.curve = curve
+        layer.color_op = color_op
+        layer.edges = edges
+        layer.edges_bool = edges_bool
 
-        a.center_x = c_x
-        a.center_y = c_y
+        layer.center_x = c_x
+        layer.center_y = c_y
 
-        a.angle = angle
-        a.gr_type = gradient
-        a.sort = sort
-        a.prew_ind = False
+        layer.angle = angle
+        layer.gr_type = gradient
+        layer.sort = sort
+        layer.prew_ind = False
 
         ' New shapes start with no rotation and unit scale, the same defaults as a ver1 row.
-        a.rotate = 0
-        a.scalex = 1
-        a.scaley = 1
-        ' The copy runs after the defaults are set, so anything it writes into a takes precedence
-        ' over them.
+        layer.rotate = 0
+        layer.scalex = 1
+        layer.scaley = 1
+        ' The copy runs after the defaults are set, so anything it writes into layer takes
+        ' precedence over them.
         If ifnew = False Then
-            sil_copy_func(sil_copy, a)
+            sil_copy_func(sil_copy, layer)
         End If
-        sils.Add(a)
+        sils.Add(layer)
         frames_current_sil = sils.Count - 1
 
         addsil_ind = True

@@ -406,9 +406,9 @@ Partial Class Siluet
         ' Both stops have the same color, so the fill is flat; a linear brush is used so a soft
         ' edge can fade along the angle. The first brush is fully opaque for the preview and is
         ' rebuilt below with opacity op.
-        Dim gr As New LinearGradientBrush(Me.rect, Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Me.angle - 90)
-        If do_prew Then draw_prew(gr)
-        gr = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Me.angle - 90)
+        Dim brush As New LinearGradientBrush(Me.rect, Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Me.angle - 90)
+        If do_prew Then draw_prew(brush)
+        brush = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Me.angle - 90)
 
         If Me.edges_bool Then
             Dim c1 As Color = Color.FromArgb(0, Me.color1, Me.color1, Me.color1)
@@ -418,11 +418,11 @@ Partial Class Siluet
             ' edges must stay within 0 to 100 to keep the middle stop in 0 to 1. E.g. edges = 20:
             ' solid up to 0.8, then fades to transparent.
             cb.Positions = New Single() {0.0F, (100 - Me.edges) / 100, 1.0F}
-            gr.InterpolationColors = cb
+            brush.InterpolationColors = cb
         End If
 
 
-        If do_fill Then merge(gr, sort, rotate, scalex, scaley)
+        If do_fill Then merge(brush, sort, rotate, scalex, scaley)
     End Sub
 
     Private Sub FillGrLine(do_prew As Boolean, do_fill As Boolean, op As Integer)
@@ -441,11 +441,11 @@ Partial Class Siluet
         b.Factors = relFactors
         b.Positions = relPositions
 
-        Dim gr As New LinearGradientBrush(Me.rect, Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Color.FromArgb(255, Me.color2, Me.color2, Me.color2), Me.angle - 90)
-        gr.Blend = b
-        If do_prew Then draw_prew(gr)
-        gr = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Color.FromArgb(op, Me.color2, Me.color2, Me.color2), Me.angle - 90)
-        gr.Blend = b
+        Dim brush As New LinearGradientBrush(Me.rect, Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Color.FromArgb(255, Me.color2, Me.color2, Me.color2), Me.angle - 90)
+        brush.Blend = b
+        If do_prew Then draw_prew(brush)
+        brush = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Color.FromArgb(op, Me.color2, Me.color2, Me.color2), Me.angle - 90)
+        brush.Blend = b
 
         ' Setting InterpolationColors replaces the Blend, so loc and curve have no effect while
         ' soft edges are on.
@@ -459,10 +459,10 @@ Partial Class Siluet
             Dim cb As New ColorBlend()
             cb.Colors = New Color() {c3, c1, c2}
             cb.Positions = New Single() {0.0F, (100 - Me.edges) / 100, 1.0F}
-            gr.InterpolationColors = cb
+            brush.InterpolationColors = cb
         End If
 
-        If do_fill Then merge(gr, sort, rotate, scalex, scaley)
+        If do_fill Then merge(brush, sort, rotate, scalex, scaley)
     End Sub
 
     Private Sub FillGrCircle(do_prew As Boolean, do_fill As Boolean, op As Integer)
@@ -470,8 +470,8 @@ Partial Class Siluet
         brush_c_x = pthGrBrush.CenterPoint.X
         brush_c_y = pthGrBrush.CenterPoint.Y
         ' These take the top-left corner of the polygon's bounding rectangle.
-        Dim CenterX As Integer = pthGrBrush.Rectangle.X
-        Dim CenterY As Integer = pthGrBrush.Rectangle.Y
+        Dim PathLeft As Integer = pthGrBrush.Rectangle.X
+        Dim PathTop As Integer = pthGrBrush.Rectangle.Y
         Dim PathWide As Integer = pthGrBrush.Rectangle.Width
         Dim PathHigh As Integer = pthGrBrush.Rectangle.Height
         pthGrBrush.Dispose()
@@ -483,21 +483,21 @@ Partial Class Siluet
         Dim Delta_Y As Integer = PathHigh / 4.5
 
         Dim p As GraphicsPath = New GraphicsPath()
-        Dim rec As New Rectangle(New Point(CenterX - Delta_X, CenterY - Delta_Y), New Size(PathWide + (Delta_X * 2), PathHigh + (Delta_Y * 2)))
+        Dim rec As New Rectangle(New Point(PathLeft - Delta_X, PathTop - Delta_Y), New Size(PathWide + (Delta_X * 2), PathHigh + (Delta_Y * 2)))
         p.AddEllipse(rec)
 
-        Dim gr As New Drawing2D.PathGradientBrush(p)
+        Dim brush As New Drawing2D.PathGradientBrush(p)
 
-        Dim c As Color() = New Color() {Color.FromArgb(255, Color2, Color2, Color2)}
-        gr.SurroundColors = c
-        gr.CenterColor = Color.FromArgb(255, Color1, Color1, Color1)
+        Dim c As Color() = New Color() {Color.FromArgb(255, color2, color2, color2)}
+        brush.SurroundColors = c
+        brush.CenterColor = Color.FromArgb(255, color1, color1, color1)
         ' -1000 in both coordinates leaves the brush's own center point.
-        If Me.center_x <> -1000 Or Me.center_y <> -1000 Then gr.CenterPoint = New PointF(Me.center_x, Me.center_y)
+        If Me.center_x <> -1000 Or Me.center_y <> -1000 Then brush.CenterPoint = New PointF(Me.center_x, Me.center_y)
 
-        If do_prew Then draw_prew(gr)
-        c = New Color() {Color.FromArgb(op, Color2, Color2, Color2)}
-        gr.SurroundColors = c
-        gr.CenterColor = Color.FromArgb(op, Color1, Color1, Color1)
+        If do_prew Then draw_prew(brush)
+        c = New Color() {Color.FromArgb(op, color2, color2, color2)}
+        brush.SurroundColors = c
+        brush.CenterColor = Color.FromArgb(op, color1, color1, color1)
 
         If Me.edges_bool Then
             Dim cs As Integer = Me.color2 * Me.edges / 100 + Me.color1 * (100 - Me.edges) / 100
@@ -510,10 +510,10 @@ Partial Class Siluet
             ' the outline, opaque color1 in the middle.
             cb.Colors = New Color() {c2, c1, c3}
             cb.Positions = New Single() {0.0F, (100 - Me.edges) / 100, 1.0F}
-            gr.InterpolationColors = cb
+            brush.InterpolationColors = cb
         End If
 
-        If do_fill Then merge(gr, sort, rotate, scalex, scaley)
+        If do_fill Then merge(brush, sort, rotate, scalex, scaley)
     End Sub
 
     Private Sub FillGrBarrel(do_prew As Boolean, do_fill As Boolean, op As Integer)
@@ -524,18 +524,18 @@ Partial Class Siluet
         Dim cur1 As Single = loc / 100
         Dim cur As Single = cur1 / 2 + curve / 100 * (cur1 / 2)
         Dim cur3 As Single = cur1 + (1 - cur1) / 2 - (curve / 100 * ((1 - cur1) / 2))
-        ' Color2 at both ends, color1 at loc, halfway at the cur and cur3 stops.
+        ' color2 at both ends, color1 at loc, halfway at the cur and cur3 stops.
         Dim relFactors As Single() = New Single() {0.0F, 0.5F, 1.0F, 0.5F, 0.0F}
         Dim relPositions As Single() = New Single() {0.0F, cur, cur1, cur3, 1.0F}
         Dim b As Blend = New Blend()
         b.Factors = relFactors
         b.Positions = relPositions
 
-        Dim gr As New LinearGradientBrush(Me.rect, Color.FromArgb(255, Me.color2, Me.color2, Me.color2), Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Me.angle - 90)
-        gr.Blend = b
-        If do_prew Then draw_prew(gr)
-        gr = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color2, Me.color2, Me.color2), Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Me.angle - 90)
-        gr.Blend = b
+        Dim brush As New LinearGradientBrush(Me.rect, Color.FromArgb(255, Me.color2, Me.color2, Me.color2), Color.FromArgb(255, Me.color1, Me.color1, Me.color1), Me.angle - 90)
+        brush.Blend = b
+        If do_prew Then draw_prew(brush)
+        brush = New LinearGradientBrush(Me.rect, Color.FromArgb(op, Me.color2, Me.color2, Me.color2), Color.FromArgb(op, Me.color1, Me.color1, Me.color1), Me.angle - 90)
+        brush.Blend = b
 
         If Me.edges_bool Then
             Dim cs As Integer = Me.color1 * (Me.edges / 2) / 100 + Me.color2 * (100 - Me.edges / 2) / 100
@@ -548,10 +548,10 @@ Partial Class Siluet
             ' edges / 2 is floating point (15 gives 7.5). E.g. edges = 40: stops at 0, 0.2, 0.5,
             ' 0.8, 1, symmetric and independent of loc.
             cb.Positions = New Single() {0.0F, (Me.edges / 2) / 100, 0.5F, (100 - Me.edges / 2) / 100, 1.0F}
-            gr.InterpolationColors = cb
+            brush.InterpolationColors = cb
         End If
 
-        If do_fill Then merge(gr, sort, rotate, scalex, scaley)
+        If do_fill Then merge(brush, sort, rotate, scalex, scaley)
     End Sub
     Private Sub FillGrTri(do_prew As Boolean, do_fill As Boolean, op As Integer)
         Dim pthGrBrush As New PathGradientBrush(coords)
@@ -658,12 +658,12 @@ Partial Class Siluet
         pic.UnlockBits(b1)
         pic_op.UnlockBits(b2)
 
-        Dim gr As New TextureBrush(pic)
-        gr.TranslateTransform(Me.rect.X, Me.rect.Y)
-        If do_prew Then draw_prew(gr)
-        gr = New TextureBrush(pic_op)
-        gr.TranslateTransform(Me.rect.X, Me.rect.Y)
+        Dim brush As New TextureBrush(pic)
+        brush.TranslateTransform(Me.rect.X, Me.rect.Y)
+        If do_prew Then draw_prew(brush)
+        brush = New TextureBrush(pic_op)
+        brush.TranslateTransform(Me.rect.X, Me.rect.Y)
 
-        If do_fill Then merge(gr, sort, rotate, scalex, scaley)
+        If do_fill Then merge(brush, sort, rotate, scalex, scaley)
     End Sub
 End Class
