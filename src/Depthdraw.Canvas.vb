@@ -239,7 +239,7 @@ Partial Friend Class Depthdraw
                     graf_old_main_im = graf_temp_main_im.Clone
                 End If
                 For i = step1 To sils.Count - 1
-                    If CBool(sils(i).enable) = True And CInt(sils(i).kolvo) > 2 Then
+                    If sils(i).enable = True And sils(i).kolvo > 2 Then
                         fillgrad(i, False, True)
                         graf_old_main_im = graf_main_im
                         If i = frames_current_sil - 1 Then
@@ -399,9 +399,7 @@ Partial Friend Class Depthdraw
         ' Panel_layers holds two controls per drawn layer, the layer button and its on/off toggle;
         ' the button's Name is the layer's index in sils, which layers with no button (the empty
         ' one a new picture starts with) keep from matching the control's position.
-        Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(DirectCast(sender, Control))
         Dim silnum As Integer = sender.name
-        Dim addnum As Integer = selectedindex + 1
 
         ' With Z held the layer is copied into a new Siluet. With X held that copy is pasted as a
         ' new layer.
@@ -480,17 +478,16 @@ Partial Friend Class Depthdraw
         buffered = False
         sil_finish = True
         sil_start = False
-        Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(DirectCast(sender, Control))
+        Dim selectedindex As Integer = Panel_layers.Controls.IndexOf(sender)
         ' The toggle sits right after its layer button and is named "pbl_temp_dop" and the layer's
         ' index in sils.
         Dim silnum As Integer = sender.Name.Substring("pbl_temp_dop".Length)
-        Dim addnum As Integer = selectedindex
         ' Green marks an enabled layer and gray a disabled one.
-        If CBool(sils(silnum).enable) = False Then
-            Panel_layers.Controls(addnum).BackColor = Color.LimeGreen
+        If sils(silnum).enable = False Then
+            Panel_layers.Controls(selectedindex).BackColor = Color.LimeGreen
             sils(silnum).enable = True
         Else
-            Panel_layers.Controls(addnum).BackColor = Color.Gray
+            Panel_layers.Controls(selectedindex).BackColor = Color.Gray
             sils(silnum).enable = False
         End If
         val_changed = True

@@ -42,7 +42,7 @@ Partial Class Depthdraw
         For i = 0 To Me.sils.Count - 1
             ' A thumbnail is made only when kolvo exceeds 2, none exists yet, and enable_del is
             ' not set.
-            If CInt(Me.sils(i).kolvo) > 2 And Me.sils(i).prew_ind = False And Me.sils(i).enable_del = False Then
+            If Me.sils(i).kolvo > 2 And Me.sils(i).prew_ind = False And Me.sils(i).enable_del = False Then
                 Dim pictureBox As System.Windows.Forms.PictureBox = New System.Windows.Forms.PictureBox
                 Dim pictureBox2 As System.Windows.Forms.PictureBox = New System.Windows.Forms.PictureBox
                 ' The name holds the index into sils. Dragging parses it back to an integer, and
@@ -134,11 +134,11 @@ Partial Class Depthdraw
                 If x < 0 And (Me.layer_drag_s - x) <= last_sil Then
                     move_layer_up(last_sil, x)
                     SilLayersReDraw(True, False, False)
-                    Call cur_layer_color(Color.Red, True)
+                    cur_layer_color(Color.Red, True)
                 ElseIf x > 0 And (Me.layer_drag_s - x) >= 0 Then
                     move_layer_down(last_sil, x)
                     SilLayersReDraw(True, False, False)
-                    Call cur_layer_color(Color.Red, True)
+                    cur_layer_color(Color.Red, True)
                 End If
 
             End If
@@ -244,12 +244,6 @@ Partial Class Depthdraw
         Me.input_bool = False
         Me.output_bool = False
 
-        Me.input = Me.ImageEmptyPB
-        Me.input_orig = Me.ImageEmptyPB
-        Me.output = Me.ImageEmptyPB
-        Me.input_bool = False
-        Me.output_bool = False
-
     End Sub
     Private Sub prew_num_color()
 
@@ -323,8 +317,7 @@ Partial Class Depthdraw
         Dim encoders As ImageCodecInfo()
         encoders = ImageCodecInfo.GetImageEncoders()
         For j = 0 To encoders.Length - 1
-            Dim t_type As String = type.ToString()
-            If (encoders(j).FormatDescription.Equals(t_type)) Then
+            If (encoders(j).FormatDescription.Equals(type)) Then
                 Return encoders(j)
             End If
         Next j

@@ -3,7 +3,6 @@ Partial Friend Class Depthdraw
     Inherits System.Windows.Forms.Form
 
     Private Sub read_dd()
-        Dim fl As Boolean = True
         Label_ind.Text = "Please, wait"
         Label_ind.ForeColor = Color.DarkRed
         Me.Cursor = Cursors.WaitCursor
@@ -29,7 +28,7 @@ Partial Friend Class Depthdraw
 
             param = {}
 
-            If File.Exists(paramfilename) And fl = True Then
+            If File.Exists(paramfilename) Then
 
                 data = File.ReadAllText(paramfilename)
                 startfor = 0

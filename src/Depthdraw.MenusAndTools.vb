@@ -14,7 +14,6 @@ Partial Class Depthdraw
         Prew = Prew_
         Prew_out = Prew_out_
         ' The picture boxes are aliased to Prew and Prew_out before any redraw uses them.
-        Me.KeyPreview = True
         Restate()
         ReGr()
         ReDepth()

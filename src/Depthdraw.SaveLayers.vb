@@ -17,7 +17,7 @@ Partial Friend Class Depthdraw
         For i = 0 To sils.Count - 1
             ' Layers with two or fewer points, or marked for deletion, are left out of the file
             ' entirely.
-            If CInt(sils(i).kolvo) > 2 And sils(i).enable_del = False Then
+            If sils(i).kolvo > 2 And sils(i).enable_del = False Then
                 str_out += sils(i).enable & vbTab
                 str_out += sils(i).color1 & vbTab
                 str_out += sils(i).color2 & vbTab

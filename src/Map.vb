@@ -38,11 +38,11 @@ Friend Class Map
         input_h = Depthdraw.PictureBox_main_dop.Height
 
         ' Source pixels per map pixel, e.g. 1920 / 960 = 2 puts source x 100 at 50.
-        scale_PB_w = CSng(input_w / PictureBox_map.Width)
-        scale_PB_h = CSng(input_h / PictureBox_map.Height)
+        scale_PB_w = input_w / PictureBox_map.Width
+        scale_PB_h = input_h / PictureBox_map.Height
 
         ' Maps depth 0..255 onto the box height: 540 / 255 ≈ 2.12 px per step.
-        cof = CSng(PictureBox_map.Height / 255)
+        cof = PictureBox_map.Height / 255
 
     End Sub
 
@@ -54,7 +54,7 @@ Friend Class Map
 
         For i As Integer = 0 To Depthdraw.sils.Count - 1
             If t_cur = i Then pen_cur = Pen2 Else pen_cur = Pen1
-            Dim sil_1 As Siluet = CType(Depthdraw.sils.Item(i), Siluet)
+            Dim sil_1 As Siluet = Depthdraw.sils.Item(i)
             Dim color1 As Integer = sil_1.color1
             Dim color2 As Integer = sil_1.color2
             Dim color3 As Integer = sil_1.color3

@@ -47,7 +47,6 @@ Class SettingsWindow_DD
         ' black.
         ColorDialog1.Color = Drawing.Color.FromArgb(Val(TB_line_color_1.Text))
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim newcolor As Integer = ColorDialog1.Color.ToArgb()
             TB_line_color_1.Text = "&H" & Hex(ColorDialog1.Color.ToArgb())
             TB_line_color_1_res.BackColor = ColorDialog1.Color
         End If

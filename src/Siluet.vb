@@ -345,7 +345,6 @@ Partial Class Siluet
                     ' bitsPerPixel must be the byte size of one pixel (4 here), since l + 3 is
                     ' read as alpha. E.g. stride 4000, y = 2, x = 5: l = 8020, alpha at 8023.
                     l = p + x * bitsPerPixel
-                    l = p + x * bitsPerPixel
                     ' A nonzero alpha byte counts as True, so only pixels the fill touched are
                     ' considered.
                     If arrCurrent2(l + 3) Then
