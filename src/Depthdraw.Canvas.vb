@@ -124,14 +124,14 @@ Partial Friend Class Depthdraw
             If scale_PB_zoom > scale_PB Then scale_PB_zoom = scale_PB
             ' Shown size at this zoom. If its right or bottom edge would end inside the box, the
             ' offset moves so that edge meets the box edge. Example: PB_w 800, scale_PB 1 and zoom
-            ' 0.8 give x = 1000, so an offset of -300 becomes -200.
-            Dim x As Integer = (PB_w * scale_PB) / scale_PB_zoom
-            Dim y As Integer = (PB_h * scale_PB) / scale_PB_zoom
-            If x + scale_PB_zoom_loc.X < PB_w Then
-                scale_PB_zoom_loc.X = PB_w - x
+            ' 0.8 give shown_w = 1000, so an offset of -300 becomes -200.
+            Dim shown_w As Integer = (PB_w * scale_PB) / scale_PB_zoom
+            Dim shown_h As Integer = (PB_h * scale_PB) / scale_PB_zoom
+            If shown_w + scale_PB_zoom_loc.X < PB_w Then
+                scale_PB_zoom_loc.X = PB_w - shown_w
             End If
-            If y + scale_PB_zoom_loc.Y < PB_h Then
-                scale_PB_zoom_loc.Y = PB_h - y
+            If shown_h + scale_PB_zoom_loc.Y < PB_h Then
+                scale_PB_zoom_loc.Y = PB_h - shown_h
             End If
             scale_PB_zoom_changed = True
             change_LB_scale()

@@ -121,22 +121,22 @@ Partial Class Depthdraw
         If Me.layer_drag_ind = True Then
             Dim thumb_w As Integer = 80
             Dim thumb_h As Integer = CInt(Me.PB_h / Me.PB_w * thumb_w)
-            ' e.Location is relative to the dragged thumbnail and rows are thumb_h + 10 apart, so x
+            ' e.Location is relative to the dragged thumbnail and rows are thumb_h + 10 apart, so this
             ' counts whole rows moved. Example: thumb_h = 60, drop at Y = -80 gives Floor(-75 / 70) =
-            ' -2. Negative x means upward, toward higher indexes.
-            Dim x As Integer = Math.Floor((e.Location.Y + 5) / (thumb_h + 10))
+            ' -2. Negative rows mean upward, toward higher indexes.
+            Dim rows As Integer = Math.Floor((e.Location.Y + 5) / (thumb_h + 10))
             Dim last_sil As Integer = Me.sils.Count - 1
 
-            If x <> 0 Then
+            If rows <> 0 Then
 
-                ' These checks keep the target index layer_drag_s - x within 0 to Count - 1. A
+                ' These checks keep the target index layer_drag_s - rows within 0 to Count - 1. A
                 ' drop outside that range is ignored.
-                If x < 0 And (Me.layer_drag_s - x) <= last_sil Then
-                    move_layer_up(last_sil, x)
+                If rows < 0 And (Me.layer_drag_s - rows) <= last_sil Then
+                    move_layer_up(last_sil, rows)
                     SilLayersReDraw(True, False, False)
                     cur_layer_color(Color.Red, True)
-                ElseIf x > 0 And (Me.layer_drag_s - x) >= 0 Then
-                    move_layer_down(last_sil, x)
+                ElseIf rows > 0 And (Me.layer_drag_s - rows) >= 0 Then
+                    move_layer_down(last_sil, rows)
                     SilLayersReDraw(True, False, False)
                     cur_layer_color(Color.Red, True)
                 End If

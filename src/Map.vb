@@ -12,8 +12,8 @@ Friend Class Map
     Private map_im As Image
     Private map_graf As Graphics
 
-    Private input_w As Integer
-    Private input_h As Integer
+    Private canvas_w As Integer
+    Private canvas_h As Integer
     Private scale_PB_w As Single
     Private scale_PB_h As Single
     Private cof As Single
@@ -34,12 +34,12 @@ Friend Class Map
         map_im = PictureBox_map.Image
 
         ' Scales are taken once here, so later size changes of the main box are ignored.
-        input_w = Depthdraw.PictureBox_main_dop.Width
-        input_h = Depthdraw.PictureBox_main_dop.Height
+        canvas_w = Depthdraw.PictureBox_main_dop.Width
+        canvas_h = Depthdraw.PictureBox_main_dop.Height
 
-        ' Source pixels per map pixel, e.g. 1920 / 960 = 2 puts source x 100 at 50.
-        scale_PB_w = input_w / PictureBox_map.Width
-        scale_PB_h = input_h / PictureBox_map.Height
+        ' Canvas pixels per map pixel, e.g. 1920 / 960 = 2 puts canvas x 100 at 50.
+        scale_PB_w = canvas_w / PictureBox_map.Width
+        scale_PB_h = canvas_h / PictureBox_map.Height
 
         ' Maps depth 0..255 onto the box height: 540 / 255 ≈ 2.12 px per step.
         cof = PictureBox_map.Height / 255
